@@ -80,6 +80,65 @@ Partial Module FileFolderInOut
     End Function
 
     ''' <summary>
+    ''' The receiving end of CreateRemoteEnforcement: takes this computer's pending command and
+    ''' carries it out, then shows any pending message.
+    ''' </summary>
+    Public Function RemoteExeFile()
+        Try
+            If MainFrm.str43EnableRemoteCmds = True Then
+                Dim Command As String = ""
+                If MySQL.CheckIfDB = True Then
+                    Using Conn As New MySqlConnection(MySQL.LoadDBSettings())
+                        Dim Cmd As New MySqlCommand("SELECT RemoteFile FROM remote WHERE ComputerName=@ComputerName AND DomainName=@DomainName AND TypeOfRemote='RemoteEnforcement'", Conn)
+                        Cmd.Parameters.AddWithValue("@ComputerName", MainFrm.ComputerNameData.Text)
+                        Cmd.Parameters.AddWithValue("@DomainName", If(MainFrm.str1DomainName, ""))
+                        Conn.Open()
+                        Dim Found As Object = Cmd.ExecuteScalar()
+                        If Found IsNot Nothing Then
+                            Command = Found.ToString
+                            Cmd.CommandText = "DELETE FROM remote WHERE ComputerName=@ComputerName AND DomainName=@DomainName AND TypeOfRemote='RemoteEnforcement'"
+                            Cmd.ExecuteNonQuery()
+                        End If
+                    End Using
+                Else
+                    Dim RmtFile As String = MainFrm.ServerShareData.Text & "\Data\Remote\" & MainFrm.ComputerNameData.Text & ".rmt"
+                    Dim OneFile As String = MainFrm.ServerShareData.Text & "\Data\Remote\" & MainFrm.ComputerNameData.Text & ".one"
+                    If File.Exists(RmtFile) And File.Exists(OneFile) Then
+                        Dim Lines() As String = File.ReadAllLines(RmtFile)
+                        ' The markers are those CreateRemoteEnforcement writes; a file without them
+                        ' is left alone.
+                        If Crypto.Decrypt(Lines(0), "<ENCRYPTION_KEY>") = "M329J20218KWOIDJFEIWTL" And Crypto.Decrypt(Lines(1), "<ENCRYPTION_KEY>") = "Remote Enforcement" And File.ReadAllLines(OneFile)(2) = "AB38X98ASIFJEI3278" Then
+                            Command = Crypto.Decrypt(Lines(2), "<ENCRYPTION_KEY>")
+                            If Command <> "Unload" Then Command = "Force " & Command
+                            File.Delete(RmtFile)
+                            File.Delete(OneFile)
+                        End If
+                    End If
+                End If
+
+                If Command = "Unload" Then
+                    ' Any close but the user's logs out in MainFrm_FormClosing.
+                    Application.Exit()
+                ElseIf Command <> "" Then
+                    If MainFrm.HibernationStarted = False Then
+                        MainFrm.LoggingOut = True
+                    End If
+                    WriteLog(Command)
+                    Enforcement.Show()
+                    Enforcement.SpecialEnforcementLbl.Text = Command
+                End If
+            End If
+        Catch ex As Exception
+            WriteErrorLog("Error - Line(" & Err.Erl & ") - Err#(" & Err.Number & ") - " & ex.StackTrace & " - (" & Err.Description & ")")
+        End Try
+
+        If MainFrm.str65MessageEnabled = True Then
+            RemoteMessage()
+        End If
+        Return Nothing
+    End Function
+
+    ''' <summary>
     ''' "All" targets every computer recorded for the current user, and "AllExcept" skips the one in
     ''' ComputerNameData. Any other Type does nothing.
     ''' </summary>
