@@ -230,8 +230,7 @@ Module FileFolderInOut
                     Dim di() As String = System.IO.Directory.GetFiles(MainFrm.str39ServerSharePath & "\Data\Logins\" & MainFrm.UserNameData.Text, "*.lgn")
                     For Each strComputerName As String In di
                         If Not strComputerName = "" Then
-                            strComputerName = Strip(strComputerName, MainFrm.str39ServerSharePath & "\Data\Logins\" & MainFrm.UserNameData.Text & "\")
-                            strComputerName = Strip(strComputerName, ".lgn")
+                            strComputerName = IO.Path.GetFileNameWithoutExtension(strComputerName)
                             ' Share entries always use image index 2, including the current
                             ' machine.
                             MainFrm.ComputersLst.Items.Add(strComputerName, 2)

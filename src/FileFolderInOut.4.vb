@@ -54,10 +54,8 @@ Partial Module FileFolderInOut
                     Dim FilesinPath() As String = Directory.GetFiles(MainFrm.ServerShareData.Text & "\Data\Logins\" & MainFrm.UserNameData.Text, "*.lgn")
                     For Each File As String In FilesinPath
                         If File <> "" Then
-                            ' The folder prefix and then the extension are passed to Strip so the
-                            ' list shows only what remains of the file name.
-                            File = Strip(File, MainFrm.ServerShareData.Text & "\Data\Logins\" & MainFrm.UserNameData.Text & "\")
-                            File = Strip(File, ".lgn")
+                            ' The list shows the file name without its folder and extension.
+                            File = IO.Path.GetFileNameWithoutExtension(File)
                             Enforcement.ComputersLst.Items.Add(File, 0)
                         End If
                     Next

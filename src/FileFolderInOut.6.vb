@@ -215,8 +215,7 @@ Partial Module FileFolderInOut
                         Dim MFN() As String = System.IO.Directory.GetFiles(MainFrm.str39ServerSharePath & "\Data\Logins\" & MainFrm.UserNameData.Text, "*.lgn")
                         For Each MF1 As String In MFN
                             If MF1 <> "" Then
-                                MF1 = Strip(MF1, MainFrm.str39ServerSharePath & "\Data\Logins\" & MainFrm.UserNameData.Text & "\")
-                                MF1 = Strip(MF1, ".lgn")
+                                MF1 = IO.Path.GetFileNameWithoutExtension(MF1)
                                 CreateRemoteEnforcement(Enforcement, MF1)
                             End If
                         Next
@@ -227,8 +226,7 @@ Partial Module FileFolderInOut
                         Dim MFN() As String = System.IO.Directory.GetFiles(MainFrm.str39ServerSharePath & "\Data\Logins\" & MainFrm.UserNameData.Text, "*.lgn")
                         For Each MF1 As String In MFN
                             If MF1 <> "" Then
-                                MF1 = Strip(MF1, MainFrm.str39ServerSharePath & "\Data\Logins\" & MainFrm.UserNameData.Text & "\")
-                                MF1 = Strip(MF1, ".lgn")
+                                MF1 = IO.Path.GetFileNameWithoutExtension(MF1)
                                 If MF1 <> MainFrm.ComputerNameData.Text Then
                                     CreateRemoteEnforcement(Enforcement, MF1)
                                 End If

@@ -1,0 +1,24 @@
+<Assembly: Apartment(Threading.ApartmentState.STA)>
+
+<TestFixture>
+Public Class StartTests
+
+    ''' <summary>
+    ''' Job 1 and 2: the built program started at logon reads its share, registers the login and,
+    ''' with the trial over and no RegKey.mch, logs so and ends by itself.
+    ''' </summary>
+    <Test>
+    Public Sub StartRegistersTheLoginAndEndsAtTheTrialCheck()
+        NewShare()
+        WriteSettings(Share & "\Ini\Groups\Everyone.ini", New Dictionary(Of Integer, String) From {{1, "localhost"}, {2, "1"}, {3, "30"}, {4, "Force LogOff"}, {39, Share}, {41, "2020-01-01"}, {44, "30"}, {46, "1"}, {66, "300"}, {67, "English"}})
+        Dim Run As New ProcessStartInfo("mono", """" & Path.Combine(ProgramDir, "LimitLogins3Client.exe") & """") With {.UseShellExecute = False, .WorkingDirectory = ProgramDir}
+        Using Program As Process = Process.Start(Run)
+            Assert.That(Program.WaitForExit(60000), "the program did not end by itself")
+        End Using
+        Assert.That(File.Exists(Share & "\Data\Logins\" & UserName & "\" & ComputerName & ".lgn"))
+        Assert.That(File.Exists(Share & "\Data\ComputerInfo\" & ComputerName & ".lgn"))
+        Assert.That(File.Exists(Share & "\Data\Policy\" & UserName & ".ply"))
+        Assert.That(ReadLines(ProgramDir & "\Logins.log").Last(), Does.Contain(",The client trial has expired.,Everyone"))
+    End Sub
+
+End Class
