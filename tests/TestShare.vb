@@ -11,7 +11,7 @@ Module TestShare
     Public ReadOnly UserName As String = LCase(Environment.UserName)
     Public ReadOnly ComputerName As String = LCase(Environment.MachineName)
     Public Share As String
-    Public ActionsLog As String = Path.Combine(Path.GetTempPath(), "limitlogins-test-actions.log")
+    Public ActionsLog As String = Path.Combine(Path.GetTempPath(), "limitlogins-actions-" & Process.GetCurrentProcess().Id & ".log")
 
     Public ReadOnly Property Main As MainFrm
         Get
