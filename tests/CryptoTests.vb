@@ -1,0 +1,59 @@
+''' <summary>
+''' The encrypted files as the program reads them: a policy's settings file on the share and the
+''' config lines ReadLine gives.
+''' </summary>
+<TestFixture>
+Public Class CryptoTests
+
+    ''' <summary>
+    ''' Job 1, share mode: ReadClientFile reads the Everyone settings file as the admin console wrote
+    ''' it into MainFrm; line 68 is encrypted twice, and the empty lines 38 and 40 keep their old
+    ''' values without stopping the lines after them.
+    ''' </summary>
+    <Test>
+    Public Sub ReadClientFileLoadsTheSettingsFileFromTheShare()
+        NewShare()
+        Dim Settings As New Dictionary(Of Integer, String) From {{1, "localhost"}, {2, "3"}, {3, "45"}, {4, "Force PowerOff"}, {9, "8"}, {10, "Hours"}, {39, Share}, {41, "2031-12-31"}, {44, "40"}, {46, "1"}, {66, "300"}, {67, "French"}, {68, "secret"}, {71, "True"}, {73, "True"}}
+        ' The console writes True or False on every check box line.
+        For Each Line As Integer In {5, 7, 8, 12, 14, 15, 16, 17, 18, 19, 20, 22, 23, 24, 25, 26, 27, 28, 33, 34, 35, 36, 37, 43, 45, 55, 57, 58, 60, 64, 65, 69, 70, 74, 75}
+            If Not Settings.ContainsKey(Line) Then Settings(Line) = "False"
+        Next
+        WriteSettings(Share & "\Ini\Groups\Everyone.ini", Settings)
+        Main.str38CancelPassword = "kept"
+        Main.str40DateOfExpire1 = "kept"
+        Main.str71AfterClientAwakesEnforce = False
+
+        FileFolderInOut.ReadClientFile("Everyone")
+
+        Assert.That(Main.PolicySetFromData.Text, [Is].EqualTo("Group"))
+        Assert.That(Main.str2LimitOfLogins, [Is].EqualTo("3"))
+        Assert.That(Main.LoginsAllowedData.Text, [Is].EqualTo("3"))
+        Assert.That(Main.str3WarningTime, [Is].EqualTo(45))
+        Assert.That(Main.str4LLEnforcement, [Is].EqualTo("Force PowerOff"))
+        Assert.That(Main.str38CancelPassword, [Is].EqualTo("kept"))
+        Assert.That(Main.str40DateOfExpire1, [Is].EqualTo("kept"))
+        Assert.That(Main.str41DateOfExpire, [Is].EqualTo(New Date(2031, 12, 31)))
+        Assert.That(Main.str44RemoteConnectionInterval, [Is].EqualTo(40))
+        Assert.That(Main.str67ClientLanguage, [Is].EqualTo("French"))
+        Assert.That(Main.str68Password, [Is].EqualTo("secret"))
+        Assert.That(Main.str71AfterClientAwakesEnforce, [Is].True)
+        Assert.That(Main.str73RemoteSuspendEnabled, [Is].True)
+    End Sub
+
+    ''' <summary>
+    ''' ReadLine gives a line of dmn-setup.dmn; a line encrypted with another key gives no value,
+    ''' and the failure goes to Error.log beside the program instead of to the caller.
+    ''' </summary>
+    <Test>
+    Public Sub ReadLineDecryptsALineAndLogsOneOfAnotherKey()
+        NewShare()
+        Assert.That(FileFolderInOut.ReadLine(ProgramDir & "\dmn-setup.dmn", 2), [Is].EqualTo("localhost"))
+
+        ' "otherhost" encrypted with the key "ANOTHER-KEY"; fixed, so that its padding never passes.
+        File.WriteAllLines(Share & "\Other.dmn", {"MUm4G2SZ3seYuik3UsJkrjypc4qu6jGnylhW1mCXlzk="})
+        Assert.That(FileFolderInOut.ReadLine(Share & "\Other.dmn", 1), [Is].Null.Or.Empty)
+        ' One record, whose stack trace runs over several lines.
+        Assert.That(File.ReadAllText(ProgramDir & "\Error.log"), Does.StartWith(UserName & "," & ComputerName & ",").And.Contain("FileFolderInOut.ReadLine"))
+    End Sub
+
+End Class
