@@ -13,12 +13,7 @@ Public Class CryptoTests
     <Test>
     Public Sub ReadClientFileLoadsTheSettingsFileFromTheShare()
         NewShare()
-        Dim Settings As New Dictionary(Of Integer, String) From {{1, "localhost"}, {2, "3"}, {3, "45"}, {4, "Force PowerOff"}, {9, "8"}, {10, "Hours"}, {39, Share}, {41, "2031-12-31"}, {44, "40"}, {46, "1"}, {66, "300"}, {67, "French"}, {68, "secret"}, {71, "True"}, {73, "True"}}
-        ' The console writes True or False on every check box line.
-        For Each Line As Integer In {5, 7, 8, 12, 14, 15, 16, 17, 18, 19, 20, 22, 23, 24, 25, 26, 27, 28, 33, 34, 35, 36, 37, 43, 45, 55, 57, 58, 60, 64, 65, 69, 70, 74, 75}
-            If Not Settings.ContainsKey(Line) Then Settings(Line) = "False"
-        Next
-        WriteSettings(Share & "\Ini\Groups\Everyone.ini", Settings)
+        WritePolicy(New Dictionary(Of Integer, String) From {{2, "3"}, {3, "45"}, {4, "Force PowerOff"}, {41, "2019-12-31"}, {44, "40"}, {67, "French"}, {68, "secret"}, {71, "True"}})
         Main.str38CancelPassword = "kept"
         Main.str40DateOfExpire1 = "kept"
         Main.str71AfterClientAwakesEnforce = False
@@ -32,7 +27,7 @@ Public Class CryptoTests
         Assert.That(Main.str4LLEnforcement, [Is].EqualTo("Force PowerOff"))
         Assert.That(Main.str38CancelPassword, [Is].EqualTo("kept"))
         Assert.That(Main.str40DateOfExpire1, [Is].EqualTo("kept"))
-        Assert.That(Main.str41DateOfExpire, [Is].EqualTo(New Date(2031, 12, 31)))
+        Assert.That(Main.str41DateOfExpire, [Is].EqualTo(New Date(2019, 12, 31)))
         Assert.That(Main.str44RemoteConnectionInterval, [Is].EqualTo(40))
         Assert.That(Main.str67ClientLanguage, [Is].EqualTo("French"))
         Assert.That(Main.str68Password, [Is].EqualTo("secret"))

@@ -49,7 +49,7 @@ Public Class DatabaseTests
         Row(1) = "Everyone" : Row(2) = "Group" : Row(3) = "localhost"
         Row(4) = "3" : Row(5) = "45" : Row(6) = "Force PowerOff" : Row(11) = "8" : Row(12) = "Hours"
         Row(40) = "" : Row(41) = Share : Row(42) = "" : Row(44) = ""
-        Row(43) = Crypto.Encrypt("2031-12-31", "YOUR-ENCRYPTION-KEY")
+        Row(43) = Crypto.Encrypt("2019-12-31", "YOUR-ENCRYPTION-KEY")
         Row(46) = "40" : Row(48) = "1" : Row(63) = "300" : Row(64) = "French"
         Row(65) = Crypto.Encrypt("secret", "YOUR-ENCRYPTION-KEY")
         Row(68) = "True" : Row(70) = "True"
@@ -63,7 +63,7 @@ Public Class DatabaseTests
         Assert.That(Main.str3WarningTime, [Is].EqualTo(45))
         Assert.That(Main.str4LLEnforcement, [Is].EqualTo("Force PowerOff"))
         Assert.That(Main.str38CancelPassword, [Is].EqualTo("kept"))
-        Assert.That(Main.str41DateOfExpire, [Is].EqualTo(New Date(2031, 12, 31)))
+        Assert.That(Main.str41DateOfExpire, [Is].EqualTo(New Date(2019, 12, 31)))
         Assert.That(Main.str44RemoteConnectionInterval, [Is].EqualTo(40))
         Assert.That(Main.str67ClientLanguage, [Is].EqualTo("French"))
         Assert.That(Main.str68Password, [Is].EqualTo("secret"))

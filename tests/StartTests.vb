@@ -10,7 +10,7 @@ Public Class StartTests
     <Test>
     Public Sub StartRegistersTheLoginAndEndsAtTheTrialCheck()
         NewShare()
-        WriteSettings(Share & "\Ini\Groups\Everyone.ini", New Dictionary(Of Integer, String) From {{1, "localhost"}, {2, "1"}, {3, "30"}, {4, "Force LogOff"}, {39, Share}, {41, "2020-01-01"}, {44, "30"}, {46, "1"}, {66, "300"}, {67, "English"}})
+        WritePolicy(New Dictionary(Of Integer, String))
         Dim Run As New ProcessStartInfo("mono", """" & Path.Combine(ProgramDir, "LimitLogins3Client.exe") & """") With {.UseShellExecute = False, .WorkingDirectory = ProgramDir}
         Using Program As Process = Process.Start(Run)
             Assert.That(Program.WaitForExit(60000), "the program did not end by itself")

@@ -117,6 +117,24 @@ Module TestShare
         File.WriteAllLines(FileName, Lines)
     End Sub
 
+    ''' <summary>
+    ''' A settings file for Everyone on the share with every line the client reads set to a valid
+    ''' value (an empty line where a number, flag or date is read stops the reading), changed by the
+    ''' given lines.
+    ''' </summary>
+    Public Sub WritePolicy(ByVal Changes As Dictionary(Of Integer, String))
+        Dim Values As New Dictionary(Of Integer, String) From {
+            {1, "localhost"}, {2, "1"}, {3, "60"}, {4, "Force LogOff"}, {9, "0"}, {10, "Seconds"}, {11, "Force LogOff"}, {21, "Force LogOff"},
+            {25, "True"}, {26, "True"}, {27, "True"}, {39, Share}, {41, "2020-01-01"}, {44, "30"}, {46, "1"}, {64, "True"}, {66, "300"}, {67, "English"}, {73, "True"}}
+        For Each Flag As Integer In {5, 7, 8, 12, 14, 15, 16, 17, 18, 19, 20, 22, 23, 24, 28, 33, 34, 35, 36, 37, 43, 45, 55, 57, 58, 60, 65, 69, 70, 71}
+            Values(Flag) = "False"
+        Next
+        For Each Change As KeyValuePair(Of Integer, String) In Changes
+            Values(Change.Key) = Change.Value
+        Next
+        WriteSettings(Share & "\Ini\Groups\Everyone.ini", Values)
+    End Sub
+
     Public Sub AddLgn(ByVal Computer As String)
         Directory.CreateDirectory(Share & "\Data\Logins\" & UserName)
         File.WriteAllText(Share & "\Data\Logins\" & UserName & "\" & Computer & ".lgn", "Do not delete!")
