@@ -30,7 +30,6 @@ Partial Class Message
         Me.LastMessageTimeData = New System.Windows.Forms.Label()
         Me.MessageTxt = New System.Windows.Forms.TextBox()
         Me.ReplyBtn = New System.Windows.Forms.Button()
-        Me.CloseBtn = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'UserWhoSentLbl
@@ -84,24 +83,15 @@ Partial Class Message
         'ReplyBtn
         '
         Me.ReplyBtn.Enabled = False
-        Me.ReplyBtn.Location = New System.Drawing.Point(216, 230)
+        Me.ReplyBtn.Location = New System.Drawing.Point(297, 230)
         Me.ReplyBtn.Name = "ReplyBtn"
         Me.ReplyBtn.Size = New System.Drawing.Size(75, 23)
         Me.ReplyBtn.Text = "Reply"
-        '
-        'CloseBtn
-        '
-        Me.CloseBtn.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.CloseBtn.Location = New System.Drawing.Point(297, 230)
-        Me.CloseBtn.Name = "CloseBtn"
-        Me.CloseBtn.Size = New System.Drawing.Size(75, 23)
-        Me.CloseBtn.Text = "Close"
         '
         'Message
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.CancelButton = Me.CloseBtn
         Me.ClientSize = New System.Drawing.Size(384, 265)
         Me.Controls.Add(Me.UserWhoSentLbl)
         Me.Controls.Add(Me.UserWhoSentData)
@@ -111,7 +101,6 @@ Partial Class Message
         Me.Controls.Add(Me.LastMessageTimeData)
         Me.Controls.Add(Me.MessageTxt)
         Me.Controls.Add(Me.ReplyBtn)
-        Me.Controls.Add(Me.CloseBtn)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.Name = "Message"
@@ -130,5 +119,4 @@ Partial Class Message
     Friend WithEvents LastMessageTimeData As System.Windows.Forms.Label
     Friend WithEvents MessageTxt As System.Windows.Forms.TextBox
     Friend WithEvents ReplyBtn As System.Windows.Forms.Button
-    Friend WithEvents CloseBtn As System.Windows.Forms.Button
 End Class

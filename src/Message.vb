@@ -38,8 +38,4 @@ Public Class Message
         End Try
     End Sub
 
-    Private Sub CloseBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseBtn.Click
-        Close()
-    End Sub
-
 End Class
