@@ -22,9 +22,12 @@ Module MySQL
             MainFrm.varNetworkAddress = FileFolderInOut.ReadLine(IniFile, 2)
             MainFrm.varUserName = FileFolderInOut.ReadLine(IniFile, 3)
             MainFrm.varPassword = FileFolderInOut.ReadLine(IniFile, 4)
-            If FileFolderInOut.ReadLine(IniFile, 5) <> "" Then MainFrm.varPort = FileFolderInOut.ReadLine(IniFile, 5)
-            If FileFolderInOut.ReadLine(IniFile, 6) <> "" Then MainFrm.varMinPoolSize = FileFolderInOut.ReadLine(IniFile, 6)
-            If FileFolderInOut.ReadLine(IniFile, 7) <> "" Then MainFrm.varConnectionTimeout = FileFolderInOut.ReadLine(IniFile, 7)
+            Dim Port As String = FileFolderInOut.ReadLine(IniFile, 5)
+            Dim MinPoolSize As String = FileFolderInOut.ReadLine(IniFile, 6)
+            Dim ConnectionTimeout As String = FileFolderInOut.ReadLine(IniFile, 7)
+            If Port <> "" Then MainFrm.varPort = Port
+            If MinPoolSize <> "" Then MainFrm.varMinPoolSize = MinPoolSize
+            If ConnectionTimeout <> "" Then MainFrm.varConnectionTimeout = ConnectionTimeout
             MainFrm.dbSettingsHaveBeenSet = True
         End If
 

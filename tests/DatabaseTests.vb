@@ -59,16 +59,7 @@ Public Class DatabaseTests
 
         FileFolderInOut.ReadClientFile("Everyone")
 
-        Assert.That(Main.str2LimitOfLogins, [Is].EqualTo("3"))
-        Assert.That(Main.str3WarningTime, [Is].EqualTo(45))
-        Assert.That(Main.str4LLEnforcement, [Is].EqualTo("Force PowerOff"))
-        Assert.That(Main.str38CancelPassword, [Is].EqualTo("kept"))
-        Assert.That(Main.str41DateOfExpire, [Is].EqualTo(New Date(2019, 12, 31)))
-        Assert.That(Main.str44RemoteConnectionInterval, [Is].EqualTo(40))
-        Assert.That(Main.str67ClientLanguage, [Is].EqualTo("French"))
-        Assert.That(Main.str68Password, [Is].EqualTo("secret"))
-        Assert.That(Main.str71AfterClientAwakesEnforce, [Is].True)
-        Assert.That(Main.str73RemoteSuspendEnabled, [Is].True)
+        AssertPolicyLoaded()
     End Sub
 
     ''' <summary>

@@ -135,6 +135,24 @@ Module TestShare
         WriteSettings(Share & "\Ini\Groups\Everyone.ini", Values)
     End Sub
 
+    ''' <summary>
+    ''' The fields of the sample policy that both storage modes load: logins allowed 3, 45
+    ''' seconds, Force PowerOff, expiry 2019-12-31, remote interval 40, French, password "secret",
+    ''' the awake and suspend permissions on, and the cancel password "kept" from before.
+    ''' </summary>
+    Public Sub AssertPolicyLoaded()
+        Assert.That(Main.str2LimitOfLogins, [Is].EqualTo("3"))
+        Assert.That(Main.str3WarningTime, [Is].EqualTo(45))
+        Assert.That(Main.str4LLEnforcement, [Is].EqualTo("Force PowerOff"))
+        Assert.That(Main.str38CancelPassword, [Is].EqualTo("kept"))
+        Assert.That(Main.str41DateOfExpire, [Is].EqualTo(New Date(2019, 12, 31)))
+        Assert.That(Main.str44RemoteConnectionInterval, [Is].EqualTo(40))
+        Assert.That(Main.str67ClientLanguage, [Is].EqualTo("French"))
+        Assert.That(Main.str68Password, [Is].EqualTo("secret"))
+        Assert.That(Main.str71AfterClientAwakesEnforce, [Is].True)
+        Assert.That(Main.str73RemoteSuspendEnabled, [Is].True)
+    End Sub
+
     Public Sub AddLgn(ByVal Computer As String)
         Directory.CreateDirectory(Share & "\Data\Logins\" & UserName)
         File.WriteAllText(Share & "\Data\Logins\" & UserName & "\" & Computer & ".lgn", "Do not delete!")
