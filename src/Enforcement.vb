@@ -178,7 +178,7 @@ Public Class Enforcement
         PasswordData.Focus()
 
         If MainFrm.str68Password = "" Then
-            MainFrm.str68Password = "limit4you"
+            MainFrm.str68Password = My.Settings.DefaultAdminPassword
         End If
 
         If PasswordData.Text = MainFrm.str68Password Then
@@ -217,7 +217,8 @@ Public Class Enforcement
         Dim strComputerName As Object = ComputersLst.SelectedItems.Item(a)
 
         For Each strComputerName In ComputersLst.SelectedItems
-            FileFolderInOut.CreateRemoteEnforcement("LogOff", ComputersLst.SelectedItems.Item(a).text)
+            ' A command that could not be left for the computer grants nothing.
+            If FileFolderInOut.CreateRemoteEnforcement("LogOff", ComputersLst.SelectedItems.Item(a).text) Is Nothing Then Exit Sub
             FileFolderInOut.AddLoginToServer(MainFrm.UserNameData.Text, MainFrm.ComputerNameData.Text)
             Close()
             LockOutScrn.Close()
@@ -225,7 +226,8 @@ Public Class Enforcement
             a = a + 1
         Next
 
-
+        ' With no computer selected nothing was sent.
+        If a = 0 Then Exit Sub
         MsgBox("You are now permitted to use this computer.  The computer(s) you selected will be forced " & vbNewLine & "to remotely Logout.", MsgBoxStyle.Information, "You may remain logged in.")
     End Sub
 
@@ -235,7 +237,8 @@ Public Class Enforcement
         Dim strComputerName As Object = ComputersLst.SelectedItems.Item(a)
 
         For Each strComputerName In ComputersLst.SelectedItems
-            FileFolderInOut.CreateRemoteEnforcement("Reboot", ComputersLst.SelectedItems.Item(a).text)
+            ' A command that could not be left for the computer grants nothing.
+            If FileFolderInOut.CreateRemoteEnforcement("Reboot", ComputersLst.SelectedItems.Item(a).text) Is Nothing Then Exit Sub
             FileFolderInOut.AddLoginToServer(MainFrm.UserNameData.Text, MainFrm.ComputerNameData.Text)
             Close()
             LockOutScrn.Close()
@@ -243,7 +246,8 @@ Public Class Enforcement
             a = a + 1
         Next
 
-
+        ' With no computer selected nothing was sent.
+        If a = 0 Then Exit Sub
         MsgBox("You are now permitted to use this computer.  The computer(s) you selected will be forced " & vbNewLine & "to remotely Restart.", MsgBoxStyle.Information, "You may remain logged in.")
     End Sub
 
@@ -253,7 +257,8 @@ Public Class Enforcement
         Dim strComputerName As Object = ComputersLst.SelectedItems.Item(a)
 
         For Each strComputerName In ComputersLst.SelectedItems
-            FileFolderInOut.CreateRemoteEnforcement("PowerOff", ComputersLst.SelectedItems.Item(a).text)
+            ' A command that could not be left for the computer grants nothing.
+            If FileFolderInOut.CreateRemoteEnforcement("PowerOff", ComputersLst.SelectedItems.Item(a).text) Is Nothing Then Exit Sub
             FileFolderInOut.AddLoginToServer(MainFrm.UserNameData.Text, MainFrm.ComputerNameData.Text)
             Close()
             LockOutScrn.Close()
@@ -261,6 +266,8 @@ Public Class Enforcement
             a = a + 1
         Next
 
+        ' With no computer selected nothing was sent.
+        If a = 0 Then Exit Sub
         MsgBox("You are now permitted to use this computer.  The computer(s) you selected will be forced " & vbNewLine & "to remotely Shutdown.", MsgBoxStyle.Information, "You may remain logged in.")
     End Sub
 

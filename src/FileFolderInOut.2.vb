@@ -261,7 +261,7 @@ Partial Module FileFolderInOut
                 Catch ex As Exception
                     WriteErrorLog("Error - Line(" & Err.Erl & ") - " & "Err#(" & Err.Number & ") - " & ex.StackTrace & " - (" & Err.Description & ")")
                 Finally
-
+                    If Not objReader Is Nothing Then objReader.Close()
                 End Try
             Else
             End If

@@ -215,7 +215,7 @@ Module FileFolderInOut
                 ' may be partly filled and the count keeps its old value.
                 MainFrm.CurrentLoginsData.Text = I
             Catch ex As Exception
-
+                WriteErrorLog("Error - Line(" & Err.Erl & ") - Err#(" & Err.Number & ") - " & ex.StackTrace & " - (" & Err.Description & ")")
             Finally
                 If Not mainconn.State = ConnectionState.Closed Then mainconn.Close()
             End Try

@@ -78,16 +78,17 @@ Partial Module FileFolderInOut
         If CheckIfDB() = True Then
             Try
                 ' Example with three items in GroupsBelongingToLst: (Everyone AND domain) OR
-                ' (dbUserGroup=@Group1 OR dbUserGroup=@Group2 AND domain) OR (@UserName AND
-                ' domain). Item 0 is never included.
-                str5Row = str5Row & "(dbUserGroup ='Everyone' AND db1DomainName=@DomainName) OR ("
+                ' ((dbUserGroup=@Group1 OR dbUserGroup=@Group2) AND domain) OR (@UserName AND
+                ' domain). Item 0 is never included; with no other item the groups' part is FALSE.
+                str5Row = str5Row & "(dbUserGroup ='Everyone' AND db1DomainName=@DomainName) OR (("
                 For Count = 1 To MainFrm.GroupsBelongingToLst.Items.Count - 1
                     If Count = MainFrm.GroupsBelongingToLst.Items.Count - 1 Then
-                        str5Row = str5Row & " dbUserGroup=@Group" & Count & " AND db1DomainName=@DomainName)"
+                        str5Row = str5Row & " dbUserGroup=@Group" & Count & ") AND db1DomainName=@DomainName)"
                     Else
                         str5Row = str5Row & "dbUserGroup=@Group" & Count & " OR "
                     End If
                 Next
+                If MainFrm.GroupsBelongingToLst.Items.Count < 2 Then str5Row = str5Row & "FALSE))"
                 str5Row = str5Row & " OR (dbUserGroup =@UserName AND db1DomainName=@DomainName)"
                 str5Row = "Select dbUserGroup, dbTypeOfUserGroup, db1DomainName, db46Priority FROM clientsettings WHERE " & str5Row
             Catch ex As Exception
@@ -137,6 +138,7 @@ Partial Module FileFolderInOut
                 MainFrm.FinalGroupLst.Items.Add(Item)
 
             Catch ex As Exception
+                WriteErrorLog("Error - Line(" & Err.Erl & ") - Err#(" & Err.Number & ") - " & ex.StackTrace & " - (" & Err.Description & ")")
             Finally
                 If ConnSettings.State <> 0 Then
                     ConnSettings.Close()

@@ -141,6 +141,7 @@ Partial Module FileFolderInOut
 
             End Try
         Else
+            Dim objReader As System.IO.StreamReader = Nothing
             Try
 
                 Dim str195EnabledMessage As String
@@ -157,7 +158,7 @@ Partial Module FileFolderInOut
                 ' reply flag, time, sound flag, loop flag, sound name, message, enabled flag.
                 ' Lines past ten are ignored, and missing lines leave their variables Nothing.
                 If File.Exists(MainFrm.ServerShareData.Text & "\Data\Remote\Message" & MainFrm.ComputerNameData.Text & ".rmt") Then
-                    Dim objReader As New System.IO.StreamReader(MainFrm.ServerShareData.Text & "\Data\Remote\Message" & MainFrm.ComputerNameData.Text & ".rmt")
+                    objReader = New System.IO.StreamReader(MainFrm.ServerShareData.Text & "\Data\Remote\Message" & MainFrm.ComputerNameData.Text & ".rmt")
                     Dim sLine As String = ""
                     Dim lineCOunt As Integer
                     Do
@@ -213,6 +214,13 @@ Partial Module FileFolderInOut
                                     Message.ReplyBtn.Enabled = True
                                 End If
                                 Message.LastMessageTimeData.Text = str203Time
+                                ' The file is removed once the message has been shown, before its
+                                ' sound, so a sound that fails to load does not bring it back. If
+                                ' messaging is switched off, an enabled message's file stays for a
+                                ' later call.
+                                If IO.File.Exists(MainFrm.ServerShareData.Text & "\Data\Remote\Message" & MainFrm.ComputerNameData.Text & ".rmt") Then
+                                    IO.File.Delete(MainFrm.ServerShareData.Text & "\Data\Remote\Message" & MainFrm.ComputerNameData.Text & ".rmt")
+                                End If
                                 If MainFrm.str61MessageEnableSoundChk = True Then
                                     Dim player As New System.Media.SoundPlayer
                                     Dim soundPath As String = SoundFilePath(MainFrm.str62MessageEnableSoundCmbo)
@@ -226,12 +234,6 @@ Partial Module FileFolderInOut
                                         End If
                                     End If
 
-                                End If
-                                ' The file is removed only after the message has been shown. If
-                                ' messaging is switched off, an enabled message's file stays for a
-                                ' later call.
-                                If IO.File.Exists(MainFrm.ServerShareData.Text & "\Data\Remote\Message" & MainFrm.ComputerNameData.Text & ".rmt") Then
-                                    IO.File.Delete(MainFrm.ServerShareData.Text & "\Data\Remote\Message" & MainFrm.ComputerNameData.Text & ".rmt")
                                 End If
 
                             End If
@@ -267,7 +269,7 @@ Partial Module FileFolderInOut
                 WriteErrorLog("Error - Line(" & Err.Erl & ") - Err#(" & Err.Number & ") - " & ex.StackTrace & " - (" & Err.Description & ")")
 
             Finally
-
+                If Not objReader Is Nothing Then objReader.Close()
             End Try
         End If
 
@@ -335,6 +337,7 @@ Partial Module FileFolderInOut
                     MyConn.Close()
                 End If
             Catch ex As Exception
+                WriteErrorLog("Error - Line(" & Err.Erl & ") - Err#(" & Err.Number & ") - " & ex.StackTrace & " - (" & Err.Description & ")")
                 If MyConn.State = ConnectionState.Closed Then
 
                 Else
@@ -344,10 +347,11 @@ Partial Module FileFolderInOut
 
             End Try
         Else
+            Dim objReader As System.IO.StreamReader = Nothing
             Try
                 ' With no Email.ini the settings keep whatever values they held before.
                 If File.Exists(MainFrm.ServerShareData.Text & "\Ini\Email\Email.ini") Then
-                    Dim objReader As New System.IO.StreamReader(MainFrm.ServerShareData.Text & "\Ini\Email\Email.ini")
+                    objReader = New System.IO.StreamReader(MainFrm.ServerShareData.Text & "\Ini\Email\Email.ini")
                     Dim sLine As String = ""
                     Dim lineCOunt As Integer
                     Do
@@ -383,7 +387,7 @@ Partial Module FileFolderInOut
                 WriteErrorLog("Error - Line(" & Err.Erl & ") - Err#(" & Err.Number & ") - " & ex.StackTrace & " - (" & Err.Description & ")")
 
             Finally
-
+                If Not objReader Is Nothing Then objReader.Close()
             End Try
 
         End If
@@ -395,10 +399,10 @@ Partial Module FileFolderInOut
     ''' missing, nothing is sent and nothing is logged.
     ''' </summary>
     Public Function SendEmail(strSubject As String, strBody As String)
+        Dim writer As StreamWriter = Nothing
         Try
 
             If IO.File.Exists(My.Application.Info.DirectoryPath & "\SendEmail.exe") Then
-                Dim writer As StreamWriter
                 ' This constructor replaces any earlier Email.txt.
                 writer = New StreamWriter(My.Application.Info.DirectoryPath & "\Email.txt")
                 ' Every field sits at a fixed line position. This first line is a fixed marker.
@@ -427,6 +431,7 @@ Partial Module FileFolderInOut
             WriteErrorLog("Error - Line(" & Err.Erl & ") - Err#(" & Err.Number & ") - " & ex.StackTrace & " - (" & Err.Description & ")")
 
         Finally
+            If Not writer Is Nothing Then writer.Close()
         End Try
         Return Nothing
 

@@ -27,9 +27,9 @@ Partial Module FileFolderInOut
                 If MySQL.MySQLCountRowsInQuery("SELECT * FROM remote WHERE ComputerName = '" & SqlText(strComputer) & "' AND DomainName = '" & SqlText(MainFrm.str1DomainName) & "' AND TypeOfRemote='RemoteEnforcement'") = 0 Then
                     ' Concatenating False writes the text "False" into RunAsAdmin. DateEntered
                     ' uses a fixed yyyy-MM-dd HH:mm:ss string, so rows sort by time as text.
-                    MySQL.MySQLupdateRecord("INSERT INTO remote VALUES (null,'" & SqlText(strComputer) & "','" & SqlText(MainFrm.UserNameData.Text) & "','" & SqlText(MainFrm.str1DomainName) & "','RemoteEnforcement','" & RmtLgn & SqlText(Enforcement) & "','" & False & "','','','','" & Date.Now.ToString("yyyy-MM-dd HH:mm:ss") & "','NA')")
+                    Return MySQL.MySQLupdateRecord("INSERT INTO remote VALUES (null,'" & SqlText(strComputer) & "','" & SqlText(MainFrm.UserNameData.Text) & "','" & SqlText(MainFrm.str1DomainName) & "','RemoteEnforcement','" & RmtLgn & SqlText(Enforcement) & "','" & False & "','','','','" & Date.Now.ToString("yyyy-MM-dd HH:mm:ss") & "','NA')")
                 Else
-                    MySQL.MySQLupdateRecord("UPDATE remote SET UserName='" & SqlText(MainFrm.UserNameData.Text) & "', TypeOfRemote='RemoteEnforcement', RemoteFile='" & RmtLgn & SqlText(Enforcement) & "', RunAsAdmin='" & False & "', AdminUser='', AdminPass='', AdminDomain='', DateEntered='" & Date.Now.ToString("yyyy-MM-dd HH:mm:ss") & "' WHERE ComputerName = '" & SqlText(strComputer) & "' AND DomainName = '" & SqlText(MainFrm.str1DomainName) & "' AND TypeOfRemote='RemoteEnforcement'")
+                    Return MySQL.MySQLupdateRecord("UPDATE remote SET UserName='" & SqlText(MainFrm.UserNameData.Text) & "', TypeOfRemote='RemoteEnforcement', RemoteFile='" & RmtLgn & SqlText(Enforcement) & "', RunAsAdmin='" & False & "', AdminUser='', AdminPass='', AdminDomain='', DateEntered='" & Date.Now.ToString("yyyy-MM-dd HH:mm:ss") & "' WHERE ComputerName = '" & SqlText(strComputer) & "' AND DomainName = '" & SqlText(MainFrm.str1DomainName) & "' AND TypeOfRemote='RemoteEnforcement'")
                 End If
             Else
                 ' Both old files are removed first, so a new .rmt is never paired with a .one left
@@ -65,12 +65,13 @@ Partial Module FileFolderInOut
                 objWriter.WriteLine("From Remote Exe")
                 objWriter.WriteLine("AB38X98ASIFJEI3278")
                 objWriter.Close()
+                Return True
 
             End If
 
         Catch ex As Exception
-            ' Failures are logged and not rethrown. Callers always get Nothing, so they cannot
-            ' tell whether the command was queued.
+            ' Failures are logged and not rethrown. Callers get Nothing then, and True when the
+            ' command was queued.
             WriteErrorLog("Error - Line(" & Err.Erl & ") - Err#(" & Err.Number & ") - " & ex.StackTrace & " - (" & Err.Description & ")")
         Finally
 
@@ -186,8 +187,7 @@ Partial Module FileFolderInOut
                     reader1 = cmd1.ExecuteReader()
                     While (reader1.Read())
 
-                        ' This comparison ignores case, but the file-share branch below compares
-                        ' names exactly.
+                        ' This comparison ignores case, as the file-share branch below does.
                         If reader1.GetString(1).ToLower <> MainFrm.ComputerNameData.Text.ToLower Then
                             CreateRemoteEnforcement(Enforcement, reader1.GetString(1))
                         End If
@@ -199,6 +199,7 @@ Partial Module FileFolderInOut
                     conn1.Close()
 
                 Catch ex As Exception
+                    WriteErrorLog("Error - Line(" & Err.Erl & ") - Err#(" & Err.Number & ") - " & ex.StackTrace & " - (" & Err.Description & ")")
                 Finally
                     If conn1.State <> ConnectionState.Closed Then
                         conn1.Close()
@@ -227,7 +228,7 @@ Partial Module FileFolderInOut
                         For Each MF1 As String In MFN
                             If MF1 <> "" Then
                                 MF1 = IO.Path.GetFileNameWithoutExtension(MF1)
-                                If MF1 <> MainFrm.ComputerNameData.Text Then
+                                If LCase(MF1) <> LCase(MainFrm.ComputerNameData.Text) Then
                                     CreateRemoteEnforcement(Enforcement, MF1)
                                 End If
 
@@ -252,6 +253,7 @@ Partial Module FileFolderInOut
     End Function
 
     Public Function WriteLog(ByVal Message As String)
+        Dim objWriter As System.IO.StreamWriter = Nothing
         Try
             If MySQL.CheckIfDB = True Then
                 ' The values must follow the logfiles column order. The last value is the second
@@ -262,7 +264,7 @@ Partial Module FileFolderInOut
                 ' Without a database, the same line is appended to up to three files: Logins.log
                 ' beside the executable, a per-user log on the share (only if Data\Logs exists),
                 ' and the shared Data\Logins.log.
-                Dim objWriter As New System.IO.StreamWriter(My.Application.Info.DirectoryPath & "\Logins.log", True)
+                objWriter = New System.IO.StreamWriter(My.Application.Info.DirectoryPath & "\Logins.log", True)
                 ' Fields are joined with commas and no quoting, so a comma in Message shifts the
                 ' later columns. The "t" format is the culture's short time, such as "2:05 PM" in
                 ' en-US.
@@ -282,7 +284,7 @@ Partial Module FileFolderInOut
 
         Catch ex As Exception
         Finally
-
+            If Not objWriter Is Nothing Then objWriter.Close()
         End Try
         Return Nothing
     End Function

@@ -39,6 +39,8 @@ Partial Module FileFolderInOut
             ' After logging, the function returns Nothing.
             WriteErrorLog("Error - Line(" & Err.Erl & ") - Err#(" & Err.Number & ") - " & _
                           exc.StackTrace & " - (" & Err.Description & ")")
+        Finally
+            If Not strFromScreen Is Nothing Then strFromScreen.Close()
         End Try
     End Function
 

@@ -14,17 +14,16 @@ Partial Public Class MainFrm
     Private Sub MainFrm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
 
-            WriteLog("Logout")
-
 
             ' Closing from the window only hides it to the tray, so this computer's login stays
-            ' recorded on the server. Only other close reasons remove it and send the logout
-            ' email.
+            ' recorded on the server. Only other close reasons log out, remove it and send the
+            ' logout email.
             If e.CloseReason = CloseReason.UserClosing Then
                 WindowState = FormWindowState.Minimized
                 ShowInTaskbar = False
                 e.Cancel = True
             Else
+                WriteLog("Logout")
                 If str34SEmailLogOut = True Then
                     SendEmail("The user " & UserNameData.Text & " has logged out.", "The user " & UserNameData.Text & " has logged out of " & ComputerNameData.Text & ". (" & Now & ")")
                 End If
@@ -127,9 +126,9 @@ Partial Public Class MainFrm
             End If
 
 
-            ' The login count is taken here, before AddLoginToServer below runs for this computer.
-            ' The database counts computerinfo rows for user and domain, and the share counts .lgn
-            ' files in the user's folder.
+            ' The login count is taken here, before AddLoginToServer below runs for this computer, so
+            ' it counts the other logins only. The database counts computerinfo rows for user and
+            ' domain, and the share counts .lgn files in the user's folder.
             If CheckIfDB() = True Then
 
 340:            CurrentLoginsData.Text = MySQLCountRowsInQuery("SELECT * FROM computerinfo WHERE UserName='" & SqlEscape(UserNameData.Text) & "' AND DomainName='" & SqlEscape(str1DomainName) & "'")
@@ -194,7 +193,7 @@ Partial Public Class MainFrm
             Else
 
 
-480:            If Int(CurrentLoginsData.Text) > str2LimitOfLogins Then
+480:            If Int(CurrentLoginsData.Text) >= str2LimitOfLogins Then
                     '*** Name: Limit Logins Exceeded
                     '*** Desc: If the user's number of logins is above the user's limit
                     '*** of logins, then show them the enforcement form.

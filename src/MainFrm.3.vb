@@ -198,10 +198,10 @@ Partial Public Class MainFrm
                 AdvancedBtn.ImageIndex = 0
                 Me.BackgroundImage = My.Resources.ClientBackground_Collapsed
             End If
-            ' An empty stored password is replaced by a built-in default, so the advanced view can
-            ' always be unlocked.
+            ' An empty stored password is replaced by the default in the program's settings, so the
+            ' advanced view can always be unlocked.
             If str68Password = "" Then
-                str68Password = "limit4you"
+                str68Password = My.Settings.DefaultAdminPassword
             End If
             If PasswordBoxData.Text = str68Password Then
                 AdminViewGrp.Visible = True

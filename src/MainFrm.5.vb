@@ -28,9 +28,9 @@ Partial Public Class MainFrm
             End If
 
             If MsgBox("Are you sure you want to Remotely Lock all remote computers that you are currently logged into? (INCLUDING this one)" & vbNewLine & vbNewLine & "You are currently logged into " & intComputersLoggedIntoCounter & " computer(s) including this one.", MsgBoxStyle.YesNo, "Are you sure?") = MsgBoxResult.Yes Then
-                ' A count of 1 means only this computer. Any other count, including 0, sends the
-                ' lock to all computers.
-                If intComputersLoggedIntoCounter = 1 Then
+                ' A count of 0 means no computer is recorded, not even this one. Any other count
+                ' sends the lock to all computers, this one included.
+                If intComputersLoggedIntoCounter = 0 Then
                     MsgBox("There are no other computer logged in.", MsgBoxStyle.Information, "No other computers are Logged In")
                 Else
                     FileFolderInOut.CreateRemoteEnforcementByComputerName("Lock", "All")

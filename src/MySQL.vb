@@ -70,6 +70,7 @@ Module MySQL
                 Conn.Open()
                 Cmd.ExecuteNonQuery()
             End Using
+            Return True
         Catch ex As Exception
             FileFolderInOut.WriteErrorLog("Error - Line(" & Err.Erl & ") - Err#(" & Err.Number & ") - " & ex.StackTrace & " - (" & Err.Description & ")")
         End Try

@@ -80,6 +80,9 @@ Module modActiveDirectory
             blnRet = True
         Catch ex As Exception
             blnRet = False
+        Finally
+            If Not objSearch Is Nothing Then objSearch.Dispose()
+            If Not entry Is Nothing Then entry.Dispose()
         End Try
         Return blnRet
     End Function
@@ -95,8 +98,8 @@ Module modActiveDirectory
         objSearch.PropertiesToLoad.Add("memberOf")
         Try
             objResults = objSearch.FindOne()
-            ' No matching account returns Nothing and leaves the list unchanged.
-            If objResults Is Nothing Then Return Nothing
+            ' No matching account returns "" and adds no group to the list.
+            If objResults Is Nothing Then Return ""
             For intIndex = 0 To objResults.Properties("memberOf").Count - 1
                 strBelongsTo = objResults.Properties("memberOf").Item(intIndex)
                 ' A memberOf value is a distinguished name, so the group name lies between the
@@ -112,6 +115,9 @@ Module modActiveDirectory
             Next
         Catch ex As Exception
             FileFolderInOut.WriteErrorLog("Error - Line(" & Err.Erl & ") - Err#(" & Err.Number & ") - " & ex.StackTrace & " - (" & Err.Description & ")")
+        Finally
+            objSearch.SearchRoot.Dispose()
+            objSearch.Dispose()
         End Try
         Return stbIds.ToString.Trim
     End Function
@@ -131,6 +137,10 @@ Module modActiveDirectory
             objArrayList.Sort()
         Catch ex As Exception
             FileFolderInOut.WriteErrorLog("Error - Line(" & Err.Erl & ") - Err#(" & Err.Number & ") - " & ex.StackTrace & " - (" & Err.Description & ")")
+        Finally
+            objSearchResultCollection.Dispose()
+            objDirectorySearcher.Dispose()
+            objDirectoryEntry.Dispose()
         End Try
         Return CType(objArrayList.ToArray(GetType(String)), String())
     End Function

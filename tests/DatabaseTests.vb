@@ -64,7 +64,7 @@ Public Class DatabaseTests
 
     ''' <summary>
     ''' Job 1: of the Everyone policy (priority 1) and the user's group's (priority 5), the group's
-    ''' comes first in FinalGroupLst.
+    ''' comes first in FinalGroupLst; another domain's policy for the user's other group is left out.
     ''' </summary>
     <Test>
     Public Sub FindAllEnabledGroupsPutsTheHighestPriorityFirst()
@@ -76,12 +76,27 @@ Public Class DatabaseTests
         For Each Policy As String() In {New String() {"Everyone", "1"}, New String() {"sales", "5"}}
             Sql("INSERT INTO clientsettings (dbUserGroup, dbTypeOfUserGroup, db1DomainName, db46Priority) VALUES (@p0, 'Group', 'localhost', @p1)", Policy(0), Policy(1))
         Next
+        Sql("INSERT INTO clientsettings (dbUserGroup, dbTypeOfUserGroup, db1DomainName, db46Priority) VALUES ('domain users', 'Group', 'otherdomain', '9')")
 
         FileFolderInOut.FindAllEnabledGroups()
 
         Assert.That(Main.FinalGroupLst.Items.Count, [Is].EqualTo(2))
         Assert.That(Main.FinalGroupLst.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(S) S.Text), [Is].EqualTo({"005", "sales", "Group"}))
         Assert.That(Main.FinalGroupLst.Items(1).SubItems(1).Text, [Is].EqualTo("Everyone"))
+    End Sub
+
+    ''' <summary>
+    ''' Job 1: with no group from the directory, the Everyone policy is found.
+    ''' </summary>
+    <Test>
+    Public Sub FindAllEnabledGroupsWithNoDirectoryGroupFindsEveryone()
+        Main.FinalGroupLst.Items.Clear()
+        Main.GroupsBelongingToLst.Items.Add("")
+        Sql("INSERT INTO clientsettings (dbUserGroup, dbTypeOfUserGroup, db1DomainName, db46Priority) VALUES ('Everyone', 'Group', 'localhost', '1')")
+
+        FileFolderInOut.FindAllEnabledGroups()
+
+        Assert.That(Main.FinalGroupLst.Items.Cast(Of ListViewItem).Select(Function(Item) Item.SubItems(1).Text), [Is].EqualTo({"Everyone"}))
     End Sub
 
     ''' <summary>

@@ -22,6 +22,21 @@ Public Class DirectoryAndEmailTests
     End Sub
 
     ''' <summary>
+    ''' Job 1: an account that the directory does not hold gets the Everyone policy.
+    ''' </summary>
+    <Test>
+    Public Sub AnAccountOutsideTheDirectoryGetsEveryone()
+        NewShare()
+        Main.FinalGroupLst.Items.Clear()
+        WriteSettings(Share & "\Ini\Groups\Everyone.ini", New Dictionary(Of Integer, String) From {{1, "localhost"}, {2, "1"}, {46, "1"}})
+
+        Main.GroupsBelongingToLst.Items.Add(GetUserGroups("localhost", "nobody-" & UserName))
+        FileFolderInOut.FindAllEnabledGroups()
+
+        Assert.That(Main.FinalGroupLst.Items(0).SubItems(1).Text, [Is].EqualTo("Everyone"))
+    End Sub
+
+    ''' <summary>
     ''' Job 15: with the logout notice on, logging out hands SendEmail.exe an Email.txt with the
     ''' settings of Email.ini and the notice.
     ''' </summary>

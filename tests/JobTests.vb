@@ -124,6 +124,52 @@ Public Class JobTests
         Assert.That(File.Exists(OwnLogin), [Is].False)
     End Sub
 
+    ''' <summary>
+    ''' Job 4: with no computer selected, or with a command that cannot be left on the share, the
+    ''' remote logout grants nothing: no message, the window stays and this login stays removed.
+    ''' </summary>
+    <Test>
+    Public Sub RemoteLogoutThatSendsNothingKeepsTheEnforcement()
+        AddLgn("pc2")
+        AddLgn(ComputerName)
+        Dim Window As Enforcement = EnforcementWindow
+        Window.Show()
+
+        Assert.That(Answering(Sub() Window.RemoteLogoutBtn.PerformClick(), "OK"), [Is].EqualTo(0), "nothing selected")
+        Directory.Delete(Share & "\Data\Remote")
+        Window.ComputersLst.Items.Cast(Of ListViewItem).First(Function(Item) Item.Text = "pc2").Selected = True
+        Assert.That(Answering(Sub() Window.RemoteLogoutBtn.PerformClick(), "OK"), [Is].EqualTo(0), "command not left")
+
+        Assert.That(Window.Visible)
+        Assert.That(File.Exists(OwnLogin), [Is].False)
+    End Sub
+
+    ''' <summary>
+    ''' Job 4 and 11: with no stored password, the default admin password is the one the program's
+    ''' settings hold, for Advanced and for Cancel.
+    ''' </summary>
+    <Test>
+    Public Sub TheDefaultAdminPasswordComesFromTheSettings()
+        Dim Settings As Object = Global.LimitLogins3Client.My.MySettings.Default
+        Settings("DefaultAdminPassword") = "changed"
+        Try
+            Main.str68Password = ""
+            Main.AdminViewGrp.Visible = False
+            Main.PasswordBoxData.Text = "limit4you"
+            Click(Main.AdvancedBtn)
+            Assert.That(SetVisible(Main.AdminViewGrp), [Is].False)
+
+            Main.str68Password = ""
+            Dim Window As Enforcement = EnforcementWindow
+            Window.Show()
+            Window.PasswordData.Text = "changed"
+            Window.CancelBtn.PerformClick()
+            Assert.That(Window.Visible, [Is].False)
+        Finally
+            Settings.Reload()
+        End Try
+    End Sub
+
 #End Region
 
 #Region "Job 5: time restriction"
@@ -250,6 +296,20 @@ Public Class JobTests
         FileFolderInOut.ReadClientFile("Everyone")
 
         Assert.That(Items.Where(Function(Item) Item.Enabled).Select(Function(Item) Item.Name), [Is].Empty)
+    End Sub
+
+    ''' <summary>
+    ''' Job 9: Lock, all of my computers including this one, with only this computer logged in,
+    ''' leaves the Lock command for this computer.
+    ''' </summary>
+    <Test>
+    Public Sub LockAllIncludingThisOneLocksThisComputerWhenAlone()
+        AddLgn(ComputerName)
+        Main.AllOfMyComputersINCLUDINGThisOneToolStripMenuItem5NEW.Enabled = True
+
+        Assert.That(Answering(Sub() Main.AllOfMyComputersINCLUDINGThisOneToolStripMenuItem5NEW.PerformClick(), "Yes", "OK"), [Is].EqualTo(1))
+
+        Assert.That(File.Exists(Share & "\Data\Remote\" & ComputerName & ".rmt"))
     End Sub
 
 #End Region

@@ -38,6 +38,15 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("limit4you")>  _
+        Public ReadOnly Property DefaultAdminPassword() As String
+            Get
+                Return CType(Me("DefaultAdminPassword"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
