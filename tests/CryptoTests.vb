@@ -6,7 +6,7 @@
 Public Class CryptoTests
 
     ''' <summary>
-    ''' Job 1, share mode: ReadClientFile reads the Everyone settings file as the admin console wrote
+    ''' Share mode: ReadClientFile reads the Everyone settings file as the admin console wrote
     ''' it into MainFrm; line 68 is encrypted twice, and the empty lines 38 and 40 keep their old
     ''' values without stopping the lines after them.
     ''' </summary>

@@ -12,7 +12,7 @@ Public Class DatabaseTests
     End Sub
 
     ''' <summary>
-    ''' Job 1 and 14: the login's computerinfo row is inserted, updated by the next check-in and
+    ''' The login's computerinfo row is inserted, updated by the next check-in and
     ''' deleted at logout.
     ''' </summary>
     <Test>
@@ -35,7 +35,7 @@ Public Class DatabaseTests
     End Sub
 
     ''' <summary>
-    ''' Job 1 and 12: ReadClientFile loads the Everyone row of clientsettings into MainFrm; the
+    ''' ReadClientFile loads the Everyone row of clientsettings into MainFrm; the
     ''' expiry (ordinal 43) and the password (65) are stored encrypted, an empty cancel password
     ''' (40) keeps the old one.
     ''' </summary>
@@ -63,7 +63,7 @@ Public Class DatabaseTests
     End Sub
 
     ''' <summary>
-    ''' Job 1: of the Everyone policy (priority 1) and the user's group's (priority 5), the group's
+    ''' Of the Everyone policy (priority 1) and the user's group's (priority 5), the group's
     ''' comes first in FinalGroupLst; another domain's policy for the user's other group is left out.
     ''' </summary>
     <Test>
@@ -86,7 +86,7 @@ Public Class DatabaseTests
     End Sub
 
     ''' <summary>
-    ''' Job 1: with no group from the directory, the Everyone policy is found.
+    ''' With no group from the directory, the Everyone policy is found.
     ''' </summary>
     <Test>
     Public Sub FindAllEnabledGroupsWithNoDirectoryGroupFindsEveryone()
@@ -100,7 +100,7 @@ Public Class DatabaseTests
     End Sub
 
     ''' <summary>
-    ''' Job 9: "all of my computers except this one" writes a LogOff command for each of the user's
+    ''' "All of my computers except this one" writes a LogOff command for each of the user's
     ''' other computers.
     ''' </summary>
     <Test>
@@ -118,7 +118,7 @@ Public Class DatabaseTests
     End Sub
 
     ''' <summary>
-    ''' Job 16: WriteLog writes a logfiles row with the message.
+    ''' WriteLog writes a logfiles row with the message.
     ''' </summary>
     <Test>
     Public Sub WriteLogWritesALogfilesRow()

@@ -2,7 +2,7 @@
 Public Class DirectoryAndEmailTests
 
     ''' <summary>
-    ''' Job 1: the user's groups come from the directory (the stand-in holds Domain Users and
+    ''' The user's groups come from the directory (the stand-in holds Domain Users and
     ''' Sales), and the group policy with a priority above Everyone's is the one applied.
     ''' </summary>
     <Test>
@@ -22,7 +22,7 @@ Public Class DirectoryAndEmailTests
     End Sub
 
     ''' <summary>
-    ''' Job 1: an account that the directory does not hold gets the Everyone policy.
+    ''' An account that the directory does not hold gets the Everyone policy.
     ''' </summary>
     <Test>
     Public Sub AnAccountOutsideTheDirectoryGetsEveryone()
@@ -37,7 +37,7 @@ Public Class DirectoryAndEmailTests
     End Sub
 
     ''' <summary>
-    ''' Job 15: with the logout notice on, logging out hands SendEmail.exe an Email.txt with the
+    ''' With the logout notice on, logging out hands SendEmail.exe an Email.txt with the
     ''' settings of Email.ini and the notice.
     ''' </summary>
     <Test>
@@ -60,7 +60,7 @@ Public Class DirectoryAndEmailTests
     End Sub
 
     ''' <summary>
-    ''' Job 10: the logged-in computers are the names of the user's .lgn files on the share.
+    ''' The logged-in computers are the names of the user's .lgn files on the share.
     ''' </summary>
     <Test>
     Public Sub TheLoggedInComputersAreListedFromTheShare()

@@ -6,7 +6,7 @@
 Public Class GeneralSystemTests
 
     ''' <summary>
-    ''' Job 6: the specific time as the settings hold it.
+    ''' The specific time as the settings hold it.
     ''' </summary>
     <Test>
     Public Sub TimeAmPmGivesTheTwelveHourTime()
@@ -16,7 +16,7 @@ Public Class GeneralSystemTests
     End Sub
 
     ''' <summary>
-    ''' Job 12: the progress bar's step fills its 100 steps over the interval, and is never 0.
+    ''' The progress bar's step fills its 100 steps over the interval, and is never 0.
     ''' </summary>
     <Test>
     Public Sub ScrollBarStepFillsTheBarOverTheInterval()
@@ -26,7 +26,7 @@ Public Class GeneralSystemTests
     End Sub
 
     ''' <summary>
-    ''' Job 1: of two policy rows with one name, the first stays; rows of other names stay too.
+    ''' Of two policy rows with one name, the first stays; rows of other names stay too.
     ''' </summary>
     <Test>
     Public Sub RemoveDuplicatesFromListBoxKeepsTheFirstRowOfAName()
@@ -44,7 +44,7 @@ Public Class GeneralSystemTests
     End Sub
 
     ''' <summary>
-    ''' Job 3 and 7: the Enforcement window counts the warning time down and then applies, as
+    ''' The Enforcement window counts the warning time down and then applies, as
     ''' MainFrm_Load shows it, the enforcement of the settings, or the one a timer set in
     ''' SpecialEnforcementLbl.
     ''' </summary>

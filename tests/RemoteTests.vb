@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 7 and 8: commands and messages for this computer, taken by RemoteCmdsTmr through
+''' Commands and messages for this computer, taken by RemoteCmdsTmr through
 ''' RemoteExeFile, in each storage mode.
 ''' </summary>
 <TestFixture>

@@ -4,7 +4,7 @@
 Public Class StartTests
 
     ''' <summary>
-    ''' Job 1 and 2: the built program started at logon reads its share, registers the login and,
+    ''' The built program started at logon reads its share, registers the login and,
     ''' with the trial over and no RegKey.mch, logs so and ends by itself.
     ''' </summary>
     <Test>

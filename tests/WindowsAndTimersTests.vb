@@ -2,13 +2,13 @@ Imports System.Reflection
 Imports Microsoft.Win32
 
 ''' <summary>
-''' The jobs of JOBS.md behind the trial check, each driven where the program starts it: a timer's
+''' The client's work behind the trial check, each driven where the program starts it: a timer's
 ''' own Tick, a button or menu item clicked, a handler that Windows calls, a dialog answered.
 ''' MainFrm stays hidden throughout, because showing it runs MainFrm_Load, which ends the process
 ''' at the trial check.
 ''' </summary>
 <TestFixture>
-Public Class JobTests
+Public Class WindowsAndTimersTests
 
     Private ReadOnly Property OwnLogin As String
         Get
@@ -41,10 +41,10 @@ Public Class JobTests
         Directory.Delete(Share, True)
     End Sub
 
-#Region "Job 3: logins exceeded"
+#Region "Logins exceeded"
 
     ''' <summary>
-    ''' Job 3: after waking, the RemoteCmdsTmr tick at the interval registers this login again,
+    ''' After waking, the RemoteCmdsTmr tick at the interval registers this login again,
     ''' finds two logins where one is allowed, shows the Enforcement window for the startup
     ''' enforcement and logs it.
     ''' </summary>
@@ -66,10 +66,10 @@ Public Class JobTests
 
 #End Region
 
-#Region "Job 4: Enforcement window"
+#Region "Enforcement window"
 
     ''' <summary>
-    ''' Job 4: logging out another computer selected in the Enforcement window sends it the LogOff
+    ''' Logging out another computer selected in the Enforcement window sends it the LogOff
     ''' command and keeps this computer logged in.
     ''' </summary>
     <Test>
@@ -89,7 +89,7 @@ Public Class JobTests
     End Sub
 
     ''' <summary>
-    ''' Job 4: Cancel with the default admin password closes the Enforcement window and registers
+    ''' Cancel with the default admin password closes the Enforcement window and registers
     ''' this login again.
     ''' </summary>
     <Test>
@@ -107,7 +107,7 @@ Public Class JobTests
     End Sub
 
     ''' <summary>
-    ''' Job 4: Cancel with a wrong password leaves the Enforcement window open and this computer
+    ''' Cancel with a wrong password leaves the Enforcement window open and this computer
     ''' logged out.
     ''' </summary>
     <Test>
@@ -125,7 +125,7 @@ Public Class JobTests
     End Sub
 
     ''' <summary>
-    ''' Job 4: with no computer selected, or with a command that cannot be left on the share, the
+    ''' With no computer selected, or with a command that cannot be left on the share, the
     ''' remote logout grants nothing: no message, the window stays and this login stays removed.
     ''' </summary>
     <Test>
@@ -145,7 +145,7 @@ Public Class JobTests
     End Sub
 
     ''' <summary>
-    ''' Job 4 and 11: with no stored password, the default admin password is the one the program's
+    ''' With no stored password, the default admin password is the one the program's
     ''' settings hold, for Advanced and for Cancel.
     ''' </summary>
     <Test>
@@ -172,10 +172,10 @@ Public Class JobTests
 
 #End Region
 
-#Region "Job 5: time restriction"
+#Region "Time restriction"
 
     ''' <summary>
-    ''' Job 5: the TimeRestrictionTmr tick that reaches the restriction time shows the Enforcement
+    ''' The TimeRestrictionTmr tick that reaches the restriction time shows the Enforcement
     ''' window with the configured enforcement and logs it; the tick before does not.
     ''' </summary>
     <Test>
@@ -196,10 +196,10 @@ Public Class JobTests
 
 #End Region
 
-#Region "Job 6: scheduled enforcement"
+#Region "Scheduled enforcement"
 
     ''' <summary>
-    ''' Job 6: on an enabled weekday at the specific time, the ScheduledEnforceTmr tick shows the
+    ''' On an enabled weekday at the specific time, the ScheduledEnforceTmr tick shows the
     ''' Enforcement window and stops the timer.
     ''' </summary>
     <Test>
@@ -218,7 +218,7 @@ Public Class JobTests
     End Sub
 
     ''' <summary>
-    ''' Job 6: at the specific time on a day that is not enabled (every other day is), the tick
+    ''' At the specific time on a day that is not enabled (every other day is), the tick
     ''' does nothing.
     ''' </summary>
     <Test>
@@ -236,10 +236,10 @@ Public Class JobTests
 
 #End Region
 
-#Region "Job 9: send remote commands"
+#Region "Send remote commands"
 
     ''' <summary>
-    ''' Job 9: Tasks, Log Out, all of my computers besides this one, answered Yes, leaves the LogOff
+    ''' Tasks, Log Out, all of my computers besides this one, answered Yes, leaves the LogOff
     ''' command for each of the user's other computers and none for this one.
     ''' </summary>
     <Test>
@@ -259,7 +259,7 @@ Public Class JobTests
     End Sub
 
     ''' <summary>
-    ''' Job 9: with only this computer logged in, the same item says there is no other computer
+    ''' With only this computer logged in, the same item says there is no other computer
     ''' and sends nothing.
     ''' </summary>
     <Test>
@@ -273,7 +273,7 @@ Public Class JobTests
     End Sub
 
     ''' <summary>
-    ''' Job 9: settings that deny log off, shutdown, restart and suspend (lines 25, 26, 27, 73)
+    ''' Settings that deny log off, shutdown, restart and suspend (lines 25, 26, 27, 73)
     ''' disable their menu items and buttons.
     ''' </summary>
     <Test>
@@ -299,7 +299,7 @@ Public Class JobTests
     End Sub
 
     ''' <summary>
-    ''' Job 9: Lock, all of my computers including this one, with only this computer logged in,
+    ''' Lock, all of my computers including this one, with only this computer logged in,
     ''' leaves the Lock command for this computer.
     ''' </summary>
     <Test>
@@ -314,10 +314,10 @@ Public Class JobTests
 
 #End Region
 
-#Region "Job 10: logged-in computers"
+#Region "Logged-in computers"
 
     ''' <summary>
-    ''' Job 10, database mode: Refresh lists the user's computers from computerinfo, not another
+    ''' Database mode: Refresh lists the user's computers from computerinfo, not another
     ''' user's, and counts them.
     ''' </summary>
     <Test>
@@ -335,10 +335,10 @@ Public Class JobTests
 
 #End Region
 
-#Region "Job 11: main window"
+#Region "Main window"
 
     ''' <summary>
-    ''' Job 11: Advanced with the admin password typed opens the advanced view.
+    ''' Advanced with the admin password typed opens the advanced view.
     ''' </summary>
     <Test>
     Public Sub AdvancedWithThePasswordOpensTheAdvancedView()
@@ -352,7 +352,7 @@ Public Class JobTests
     End Sub
 
     ''' <summary>
-    ''' Job 11: Advanced with a wrong password keeps the advanced view closed.
+    ''' Advanced with a wrong password keeps the advanced view closed.
     ''' </summary>
     <Test>
     Public Sub AdvancedWithAWrongPasswordKeepsItClosed()
@@ -366,7 +366,7 @@ Public Class JobTests
     End Sub
 
     ''' <summary>
-    ''' Job 11: Advanced clicked again on the open advanced view collapses it.
+    ''' Advanced clicked again on the open advanced view collapses it.
     ''' </summary>
     <Test>
     Public Sub AdvancedClickedAgainCollapsesTheView()
@@ -382,10 +382,10 @@ Public Class JobTests
 
 #End Region
 
-#Region "Job 12: reload settings and check in"
+#Region "Reload settings and check in"
 
     ''' <summary>
-    ''' Job 12: the ReadClientFileTmr tick at the interval reloads the settings changed on the share
+    ''' The ReadClientFileTmr tick at the interval reloads the settings changed on the share
     ''' and registers this login.
     ''' </summary>
     <Test>
@@ -402,7 +402,7 @@ Public Class JobTests
     End Sub
 
     ''' <summary>
-    ''' Job 12: with automatic intervals and 400 licences, the reload interval is the count (400)
+    ''' With automatic intervals and 400 licences, the reload interval is the count (400)
     ''' and the remote interval, 400/30, is raised to its floor of 30.
     ''' </summary>
     <Test>
@@ -422,10 +422,10 @@ Public Class JobTests
 
 #End Region
 
-#Region "Job 13: suspend and wake"
+#Region "Suspend and wake"
 
     ''' <summary>
-    ''' Job 13, database mode: suspending removes this login's row and records the computer as
+    ''' Database mode: suspending removes this login's row and records the computer as
     ''' hibernated; a second suspend updates that row instead of adding one.
     ''' </summary>
     <Test>
@@ -445,7 +445,7 @@ Public Class JobTests
     End Sub
 
     ''' <summary>
-    ''' Job 13, database mode: the RemoteCmdsTmr tick after a suspend registers this login again.
+    ''' Database mode: the RemoteCmdsTmr tick after a suspend registers this login again.
     ''' </summary>
     <Test>
     Public Sub TickAfterSuspendRegistersTheLoginAgain()
@@ -463,10 +463,10 @@ Public Class JobTests
 
 #End Region
 
-#Region "Job 14: logout"
+#Region "Logout"
 
     ''' <summary>
-    ''' Job 14: closing because Windows shuts down removes this login and its computer info.
+    ''' Closing because Windows shuts down removes this login and its computer info.
     ''' </summary>
     <Test>
     Public Sub ClosingAtShutdownRemovesTheLogin()
@@ -480,7 +480,7 @@ Public Class JobTests
     End Sub
 
     ''' <summary>
-    ''' Job 14: the user's close only hides the window to the tray and keeps the login.
+    ''' The user's close only hides the window to the tray and keeps the login.
     ''' </summary>
     <Test>
     Public Sub UsersCloseOnlyHidesTheWindow()
@@ -493,10 +493,10 @@ Public Class JobTests
 
 #End Region
 
-#Region "Job 16: logs"
+#Region "Logs"
 
     ''' <summary>
-    ''' Job 16: WriteLog appends its line to Logins.log beside the program and on the share.
+    ''' WriteLog appends its line to Logins.log beside the program and on the share.
     ''' </summary>
     <Test>
     Public Sub WriteLogAppendsToBothLoginLogs()
@@ -505,33 +505,33 @@ Public Class JobTests
             File.WriteAllLines(Log, {"earlier"})
         Next
 
-        FileFolderInOut.WriteLog("Job test")
+        FileFolderInOut.WriteLog("Test entry")
 
         For Each Log As String In Logs
             Assert.That(ReadLines(Log).First(), [Is].EqualTo("earlier"), Log)
-            Assert.That(ReadLines(Log).Last(), Does.StartWith(UserName & "," & ComputerName & ",localhost,").And.EndWith(",Job test,Everyone"), Log)
+            Assert.That(ReadLines(Log).Last(), Does.StartWith(UserName & "," & ComputerName & ",localhost,").And.EndWith(",Test entry,Everyone"), Log)
         Next
     End Sub
 
     ''' <summary>
-    ''' Job 16: WriteErrorLog appends its line to Error.log beside the program.
+    ''' WriteErrorLog appends its line to Error.log beside the program.
     ''' </summary>
     <Test>
     Public Sub WriteErrorLogAppendsToErrorLog()
         File.WriteAllLines(ProgramDir & "\Error.log", {"earlier"})
 
-        FileFolderInOut.WriteErrorLog("Job test error")
+        FileFolderInOut.WriteErrorLog("Test error")
 
         Assert.That(ReadLines(ProgramDir & "\Error.log").First(), [Is].EqualTo("earlier"))
-        Assert.That(ReadLines(ProgramDir & "\Error.log").Last(), Does.StartWith(UserName & "," & ComputerName & ",").And.EndWith(",Job test error"))
+        Assert.That(ReadLines(ProgramDir & "\Error.log").Last(), Does.StartWith(UserName & "," & ComputerName & ",").And.EndWith(",Test error"))
     End Sub
 
 #End Region
 
-#Region "Job 17: language"
+#Region "Language"
 
     ''' <summary>
-    ''' Job 17: French takes Languages\French.ini from the share as Language.ini and sets the main
+    ''' French takes Languages\French.ini from the share as Language.ini and sets the main
     ''' window's texts from it.
     ''' </summary>
     <Test>
@@ -546,7 +546,7 @@ Public Class JobTests
     End Sub
 
     ''' <summary>
-    ''' Job 17: English leaves the window's texts, even with another language's Language.ini left
+    ''' English leaves the window's texts, even with another language's Language.ini left
     ''' beside the program.
     ''' </summary>
     <Test>
