@@ -17,12 +17,12 @@ Partial Module FileFolderInOut
         ' Row 0 of FinalGroupLst must exist, because this runs outside any Try and an empty list
         ' throws to the caller. If column 2 is neither "Group" nor "Users", the share stays
         ' "Users" and PolicySetFromData keeps its earlier text.
-        If MainFrm.FinalGroupLst.Items(0).SubItems(2).Text.ToString = "Group" Then
+        If MainFrm.FinalGroupLst.Items(0).SubItems(2).Text = "Group" Then
             strShare = "Groups"
 
             MainFrm.PolicySetFromData.Text = "Group"
 
-        ElseIf MainFrm.FinalGroupLst.Items(0).SubItems(2).Text.ToString = "Users" Then
+        ElseIf MainFrm.FinalGroupLst.Items(0).SubItems(2).Text = "Users" Then
             strShare = "Users"
             MainFrm.PolicySetFromData.Text = "User"
         End If

@@ -37,9 +37,8 @@ Partial Module FileFolderInOut
                 ' the error log.
                 Exit Try
             Finally
-                ' Zero is ConnectionState.Closed, so this closes the connection only when an
-                ' exception left it open.
-                If ConnSettings.State <> 0 Then
+                ' This closes the connection only when an exception left it open.
+                If ConnSettings.State <> ConnectionState.Closed Then
                     ConnSettings.Close()
                 End If
             End Try
@@ -96,8 +95,7 @@ Partial Module FileFolderInOut
             End Try
             Dim ConnSettings As New MySqlConnection(LoadDBSettings)
             Try
-                Dim SQLSelect As String = str5Row
-                Dim SQLComm As New MySqlCommand(SQLSelect, ConnSettings)
+                Dim SQLComm As New MySqlCommand(str5Row, ConnSettings)
                 SQLComm.Parameters.AddWithValue("@DomainName", MainFrm.str1DomainName)
                 SQLComm.Parameters.AddWithValue("@UserName", MainFrm.UserNameData.Text)
                 ' This loop must use the same range as the one above, so that every @GroupN
@@ -108,12 +106,10 @@ Partial Module FileFolderInOut
                 Dim MyReader As MySqlDataReader
                 ConnSettings.Open()
                 MyReader = SQLComm.ExecuteReader()
-                Dim Name As String
                 Dim Priority As String
                 Dim NumberToRunAt As String
                 Dim Item As New ListViewItem
                 While MyReader.Read()
-                    Name = MyReader.GetString(0)
                     ' Columns are priority, name and type; the priority is padded so that text
                     ' order matches number order.
                     Priority = AddZeros(MyReader.GetString(3))
@@ -140,7 +136,7 @@ Partial Module FileFolderInOut
             Catch ex As Exception
                 WriteErrorLog("Error - Line(" & Err.Erl & ") - Err#(" & Err.Number & ") - " & ex.StackTrace & " - (" & Err.Description & ")")
             Finally
-                If ConnSettings.State <> 0 Then
+                If ConnSettings.State <> ConnectionState.Closed Then
                     ConnSettings.Close()
                 End If
             End Try

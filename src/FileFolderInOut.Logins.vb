@@ -44,7 +44,7 @@ Module FileFolderInOut
                                       "'" & MainFrm.str66ReloadSettingsInterval & "'," & _
                                       "'" & MainFrm.str64ReloadClientSettings & "'," & _
                                       "'" & FinalFileVersionInfo.FileVersion & "'," & _
-                                      "'" & MySqlHelper.EscapeString(MainFrm.FinalGroupLst.Items.Item(0).SubItems.Item(1).Text.ToString) & "')")
+                                      "'" & MySqlHelper.EscapeString(MainFrm.FinalGroupLst.Items.Item(0).SubItems.Item(1).Text) & "')")
                 Else
                     MySQLupdateRecord("UPDATE computerinfo SET SessionID='" & MainFrm.RandomNumber & "', " & _
                                       "IP='" & GetIPAddress() & "', " & _
@@ -60,7 +60,7 @@ Module FileFolderInOut
                                       "ConnectionIntervalSecs='" & MainFrm.str66ReloadSettingsInterval & "', " & _
                                       "ReloadClientSettings='" & MainFrm.str64ReloadClientSettings & "', " & _
                                       "ClientVersion='" & FinalFileVersionInfo.FileVersion & "', " & _
-                                      "AppliedGroup='" & MySqlHelper.EscapeString(MainFrm.FinalGroupLst.Items.Item(0).SubItems.Item(1).Text.ToString) & "' " & _
+                                      "AppliedGroup='" & MySqlHelper.EscapeString(MainFrm.FinalGroupLst.Items.Item(0).SubItems.Item(1).Text) & "' " & _
                                       "WHERE UserName = '" & strSqlUser & "' AND ComputerName = '" & strSqlComputer & "' AND DomainName = '" & strSqlDomain & "'")
                 End If
             Catch ex As Exception

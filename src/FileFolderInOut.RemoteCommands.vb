@@ -12,7 +12,6 @@ Partial Module FileFolderInOut
         Dim FullPath As String
         Try
 
-            Dim id As Object = 0
             Dim RmtLgn As String
             If MySQL.CheckIfDB = True Then
                 ' "Unload" is stored as is. Any other command gets a "Force " prefix, so "Lock" is
@@ -151,7 +150,6 @@ Partial Module FileFolderInOut
                 Try
                     Dim cmd1 As New MySqlCommand(query, conn1)
                     Dim reader1 As MySqlDataReader
-                    Dim id As Object = 0
                     conn1.Open()
                     reader1 = cmd1.ExecuteReader()
                     While (reader1.Read())
@@ -159,7 +157,6 @@ Partial Module FileFolderInOut
                         ' Column 1 of computerinfo is read as the computer name. A NULL there
                         ' throws and ends the loop.
                         CreateRemoteEnforcement(Enforcement, reader1.GetString(1))
-                        id += 1
 
                     End While
 
@@ -182,7 +179,6 @@ Partial Module FileFolderInOut
                 Try
                     Dim cmd1 As New MySqlCommand(query, conn1)
                     Dim reader1 As MySqlDataReader
-                    Dim id As Object = 0
                     conn1.Open()
                     reader1 = cmd1.ExecuteReader()
                     While (reader1.Read())
@@ -191,7 +187,6 @@ Partial Module FileFolderInOut
                         If reader1.GetString(1).ToLower <> MainFrm.ComputerNameData.Text.ToLower Then
                             CreateRemoteEnforcement(Enforcement, reader1.GetString(1))
                         End If
-                        id += 1
 
                     End While
 
@@ -259,7 +254,7 @@ Partial Module FileFolderInOut
                 ' The values must follow the logfiles column order. The last value is the second
                 ' column of the first FinalGroupLst row. If that list is empty, this throws and
                 ' the entry is silently dropped.
-                MySQL.MySQLupdateRecord("INSERT INTO logfiles VALUES (null,'" & SqlText(MainFrm.UserNameData.Text) & "','" & SqlText(MainFrm.ComputerNameData.Text) & "','" & SqlText(MainFrm.str1DomainName) & "','" & Date.Now.ToString("t") & "','" & Date.Now.ToString("yyyy-MM-dd HH:mm:ss") & "','" & SqlText(MainFrm.RandomNumber) & "','" & SqlText(Message) & "','" & SqlText(MainFrm.FinalGroupLst.Items.Item(0).SubItems(1).Text.ToString) & "')")
+                MySQL.MySQLupdateRecord("INSERT INTO logfiles VALUES (null,'" & SqlText(MainFrm.UserNameData.Text) & "','" & SqlText(MainFrm.ComputerNameData.Text) & "','" & SqlText(MainFrm.str1DomainName) & "','" & Date.Now.ToString("t") & "','" & Date.Now.ToString("yyyy-MM-dd HH:mm:ss") & "','" & SqlText(MainFrm.RandomNumber) & "','" & SqlText(Message) & "','" & SqlText(MainFrm.FinalGroupLst.Items.Item(0).SubItems(1).Text) & "')")
             Else
                 ' Without a database, the same line is appended to up to three files: Logins.log
                 ' beside the executable, a per-user log on the share (only if Data\Logs exists),
@@ -268,17 +263,17 @@ Partial Module FileFolderInOut
                 ' Fields are joined with commas and no quoting, so a comma in Message shifts the
                 ' later columns. The "t" format is the culture's short time, such as "2:05 PM" in
                 ' en-US.
-                objWriter.WriteLine(MainFrm.UserNameData.Text & "," & MainFrm.ComputerNameData.Text & "," & MainFrm.str1DomainName & "," & Date.Now.ToString("t") & "," & Date.Now.ToString("MM/dd/yyyy") & "," & MainFrm.RandomNumber & "," & Message & "," & MainFrm.FinalGroupLst.Items.Item(0).SubItems(1).Text.ToString)
+                objWriter.WriteLine(MainFrm.UserNameData.Text & "," & MainFrm.ComputerNameData.Text & "," & MainFrm.str1DomainName & "," & Date.Now.ToString("t") & "," & Date.Now.ToString("MM/dd/yyyy") & "," & MainFrm.RandomNumber & "," & Message & "," & MainFrm.FinalGroupLst.Items.Item(0).SubItems(1).Text)
                 objWriter.Close()
 
                 If System.IO.Directory.Exists(MainFrm.ServerShareData.Text & "\Data\Logs") Then
                     objWriter = New System.IO.StreamWriter(MainFrm.ServerShareData.Text & "\Data\Logs\\" & MainFrm.UserNameData.Text & ".log", True)
-                    objWriter.WriteLine(MainFrm.UserNameData.Text & "," & MainFrm.ComputerNameData.Text & "," & MainFrm.str1DomainName & "," & Date.Now.ToString("t") & "," & Date.Now.ToString("MM/dd/yyyy") & "," & MainFrm.RandomNumber & "," & Message & "," & MainFrm.FinalGroupLst.Items.Item(0).SubItems(1).Text.ToString)
+                    objWriter.WriteLine(MainFrm.UserNameData.Text & "," & MainFrm.ComputerNameData.Text & "," & MainFrm.str1DomainName & "," & Date.Now.ToString("t") & "," & Date.Now.ToString("MM/dd/yyyy") & "," & MainFrm.RandomNumber & "," & Message & "," & MainFrm.FinalGroupLst.Items.Item(0).SubItems(1).Text)
                     objWriter.Close()
                 End If
 
                 objWriter = New System.IO.StreamWriter(MainFrm.ServerShareData.Text & "\Data\Logins.log", True)
-                objWriter.WriteLine(MainFrm.UserNameData.Text & "," & MainFrm.ComputerNameData.Text & "," & MainFrm.str1DomainName & "," & Date.Now.ToString("t") & "," & Date.Now.ToString("MM/dd/yyyy") & "," & MainFrm.RandomNumber & "," & Message & "," & MainFrm.FinalGroupLst.Items.Item(0).SubItems(1).Text.ToString)
+                objWriter.WriteLine(MainFrm.UserNameData.Text & "," & MainFrm.ComputerNameData.Text & "," & MainFrm.str1DomainName & "," & Date.Now.ToString("t") & "," & Date.Now.ToString("MM/dd/yyyy") & "," & MainFrm.RandomNumber & "," & Message & "," & MainFrm.FinalGroupLst.Items.Item(0).SubItems(1).Text)
                 objWriter.Close()
             End If
 

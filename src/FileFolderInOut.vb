@@ -78,7 +78,6 @@ Partial Module FileFolderInOut
         Dim strFileName As String
         Dim lngTotalFiles As Integer
         Dim strFileNames() As String
-        Dim strFileNames2() As String
 
         Try
             lngTotalFiles = 0
@@ -93,8 +92,8 @@ Partial Module FileFolderInOut
                         lngTotalFiles = lngTotalFiles + 1
                     Next
                 Else
-                    strFileNames2 = Directory.GetFiles(strDir, strExtension)
-                    For Each strFileName In strFileNames2
+                    strFileNames = Directory.GetFiles(strDir, strExtension)
+                    For Each strFileName In strFileNames
                         lngTotalFiles = lngTotalFiles + 1
                     Next
                 End If

@@ -5,8 +5,6 @@ Public Class LockOutScrn
     End Sub
 
     Private Sub LockOutScrn_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim tmpScrn As System.Windows.Forms.Screen
-
         Me.WindowState = FormWindowState.Maximized
 
         ' Start nearly invisible so the overlay fades in.

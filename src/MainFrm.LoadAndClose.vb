@@ -158,7 +158,7 @@ Partial Public Class MainFrm
             Next
             ' Only the first row's "User or Group Name" column picks the client settings that are
             ' loaded.
-            ReadClientFile(FinalGroupLst.Items(0).SubItems(1).Text.ToString)
+            ReadClientFile(FinalGroupLst.Items(0).SubItems(1).Text)
             AddLoginToServer(UserNameData.Text, ComputerNameData.Text)
 
 

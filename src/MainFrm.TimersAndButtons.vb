@@ -306,7 +306,7 @@ Partial Public Class MainFrm
                     ' The settings file name comes from the second column of the first row of
                     ' FinalGroupLst. An empty list throws here and the error is logged, which
                     ' skips the rest of this tick, including the counter reset.
-                    FileFolderInOut.ReadClientFile(FinalGroupLst.Items(0).SubItems(1).Text.ToString)
+                    FileFolderInOut.ReadClientFile(FinalGroupLst.Items(0).SubItems(1).Text)
                     If str74SyncReloads = True Then
                         If str43EnableRemoteCmds = True Or str65MessageEnabled = True Then
                             FileFolderInOut.RemoteExeFile()
