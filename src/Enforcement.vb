@@ -33,65 +33,65 @@ Public Class Enforcement
 
             If System.IO.File.Exists(My.Application.Info.DirectoryPath & "\Language.ini") = True Then
 
-                Dim rdr9 As Object = New System.IO.StreamReader(My.Application.Info.DirectoryPath & "\Language.ini")
-                Dim line9 As String = rdr9.ReadLine
+                Dim Reader As Object = New System.IO.StreamReader(My.Application.Info.DirectoryPath & "\Language.ini")
+                Dim line As String = Reader.ReadLine
 
-                Do Until line9 Is Nothing
+                Do Until line Is Nothing
 
                     LineNumber += 1
 
                     If LineNumber = 48 Then
-                        Me.Text = line9
+                        Me.Text = line
                     End If
 
                     If LineNumber = 49 Then
-                        EnforcementDescriptionLbl.Text = line9
+                        EnforcementDescriptionLbl.Text = line
                     End If
 
                     If LineNumber = 50 Then
-                        LoggedInComputersGrp.Text = line9
+                        LoggedInComputersGrp.Text = line
                     End If
 
                     If LineNumber = 51 Then
-                        StartupDescriptionLbl.Text = line9
+                        StartupDescriptionLbl.Text = line
                     End If
 
                     If LineNumber = 52 Then
-                        RemoteLbl.Text = line9
+                        RemoteLbl.Text = line
                     End If
 
                     If LineNumber = 53 Then
-                        RemoteLogoutBtn.Text = line9
+                        RemoteLogoutBtn.Text = line
                     End If
 
                     If LineNumber = 54 Then
-                        RemoteRestartBtn.Text = line9
+                        RemoteRestartBtn.Text = line
                     End If
 
                     If LineNumber = 55 Then
-                        RemoteShutdownBtn.Text = line9
+                        RemoteShutdownBtn.Text = line
                     End If
 
                     If LineNumber = 56 Then
-                        SecondsLbl.Text = line9
+                        SecondsLbl.Text = line
                     End If
 
                     If LineNumber = 57 Then
-                        LogoutLocallyBtn.Text = line9
+                        LogoutLocallyBtn.Text = line
                     End If
 
                     If LineNumber = 58 Then
-                        CancelBtn.Text = line9
+                        CancelBtn.Text = line
                     End If
 
                     If LineNumber = 59 Then
-                        PasswordLbl.Text = line9
+                        PasswordLbl.Text = line
                     End If
 
-                    line9 = rdr9.ReadLine
+                    line = Reader.ReadLine
                 Loop
 
-                rdr9.Close()
+                Reader.Close()
 
             End If
 
@@ -213,61 +213,61 @@ Public Class Enforcement
 
     Private Sub RemoteLogoutBtn_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoteLogoutBtn.Click
         On Error Resume Next
-        Dim a As Object = 0
-        Dim strComputerName As Object = ComputersLst.SelectedItems.Item(a)
+        Dim intIndex As Object = 0
+        Dim MyComputer As Object = ComputersLst.SelectedItems.Item(intIndex)
 
-        For Each strComputerName In ComputersLst.SelectedItems
+        For Each MyComputer In ComputersLst.SelectedItems
             ' A command that could not be left for the computer grants nothing.
-            If FileFolderInOut.CreateRemoteEnforcement("LogOff", ComputersLst.SelectedItems.Item(a).text) Is Nothing Then Exit Sub
+            If FileFolderInOut.CreateRemoteEnforcement("LogOff", ComputersLst.SelectedItems.Item(intIndex).text) Is Nothing Then Exit Sub
             FileFolderInOut.AddLoginToServer(MainFrm.UserNameData.Text, MainFrm.ComputerNameData.Text)
             Close()
             LockOutScrn.Close()
             LockOutScrn2.Close()
-            a = a + 1
+            intIndex = intIndex + 1
         Next
 
         ' With no computer selected nothing was sent.
-        If a = 0 Then Exit Sub
+        If intIndex = 0 Then Exit Sub
         MsgBox("You are now permitted to use this computer.  The computer(s) you selected will be forced " & vbNewLine & "to remotely Logout.", MsgBoxStyle.Information, "You may remain logged in.")
     End Sub
 
     Private Sub RemoteRestartBtn_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoteRestartBtn.Click
         On Error Resume Next
-        Dim a As Object = 0
-        Dim strComputerName As Object = ComputersLst.SelectedItems.Item(a)
+        Dim intIndex As Object = 0
+        Dim MyComputer As Object = ComputersLst.SelectedItems.Item(intIndex)
 
-        For Each strComputerName In ComputersLst.SelectedItems
+        For Each MyComputer In ComputersLst.SelectedItems
             ' A command that could not be left for the computer grants nothing.
-            If FileFolderInOut.CreateRemoteEnforcement("Reboot", ComputersLst.SelectedItems.Item(a).text) Is Nothing Then Exit Sub
+            If FileFolderInOut.CreateRemoteEnforcement("Reboot", ComputersLst.SelectedItems.Item(intIndex).text) Is Nothing Then Exit Sub
             FileFolderInOut.AddLoginToServer(MainFrm.UserNameData.Text, MainFrm.ComputerNameData.Text)
             Close()
             LockOutScrn.Close()
             LockOutScrn2.Close()
-            a = a + 1
+            intIndex = intIndex + 1
         Next
 
         ' With no computer selected nothing was sent.
-        If a = 0 Then Exit Sub
+        If intIndex = 0 Then Exit Sub
         MsgBox("You are now permitted to use this computer.  The computer(s) you selected will be forced " & vbNewLine & "to remotely Restart.", MsgBoxStyle.Information, "You may remain logged in.")
     End Sub
 
     Private Sub RemoteShutdownBtn_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoteShutdownBtn.Click
         On Error Resume Next
-        Dim a As Object = 0
-        Dim strComputerName As Object = ComputersLst.SelectedItems.Item(a)
+        Dim intIndex As Object = 0
+        Dim MyComputer As Object = ComputersLst.SelectedItems.Item(intIndex)
 
-        For Each strComputerName In ComputersLst.SelectedItems
+        For Each MyComputer In ComputersLst.SelectedItems
             ' A command that could not be left for the computer grants nothing.
-            If FileFolderInOut.CreateRemoteEnforcement("PowerOff", ComputersLst.SelectedItems.Item(a).text) Is Nothing Then Exit Sub
+            If FileFolderInOut.CreateRemoteEnforcement("PowerOff", ComputersLst.SelectedItems.Item(intIndex).text) Is Nothing Then Exit Sub
             FileFolderInOut.AddLoginToServer(MainFrm.UserNameData.Text, MainFrm.ComputerNameData.Text)
             Close()
             LockOutScrn.Close()
             LockOutScrn2.Close()
-            a = a + 1
+            intIndex = intIndex + 1
         Next
 
         ' With no computer selected nothing was sent.
-        If a = 0 Then Exit Sub
+        If intIndex = 0 Then Exit Sub
         MsgBox("You are now permitted to use this computer.  The computer(s) you selected will be forced " & vbNewLine & "to remotely Shutdown.", MsgBoxStyle.Information, "You may remain logged in.")
     End Sub
 

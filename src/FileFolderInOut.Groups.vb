@@ -50,12 +50,12 @@ Partial Module FileFolderInOut
                     MainFrm.CurrentLoginsData.Text = CountFiles(MainFrm.ServerShareData.Text & "\Data\Logins\" & MainFrm.UserNameData.Text, "*.lgn", False)
                 End If
                 If Directory.Exists(MainFrm.ServerShareData.Text & "\Data\Logins\" & MainFrm.UserNameData.Text) = True Then
-                    Dim FilesinPath() As String = Directory.GetFiles(MainFrm.ServerShareData.Text & "\Data\Logins\" & MainFrm.UserNameData.Text, "*.lgn")
-                    For Each File As String In FilesinPath
-                        If File <> "" Then
+                    Dim LoginFiles() As String = Directory.GetFiles(MainFrm.ServerShareData.Text & "\Data\Logins\" & MainFrm.UserNameData.Text, "*.lgn")
+                    For Each LoginFile As String In LoginFiles
+                        If LoginFile <> "" Then
                             ' The list shows the file name without its folder and extension.
-                            File = IO.Path.GetFileNameWithoutExtension(File)
-                            Enforcement.ComputersLst.Items.Add(File, 0)
+                            LoginFile = IO.Path.GetFileNameWithoutExtension(LoginFile)
+                            Enforcement.ComputersLst.Items.Add(LoginFile, 0)
                         End If
                     Next
                 End If
@@ -73,29 +73,29 @@ Partial Module FileFolderInOut
 
     Public Function FindAllEnabledGroups()
         'Ini, MySQL
-        Dim str5Row As String = ""
+        Dim strQuery As String = ""
         If CheckIfDB() = True Then
             Try
                 ' Example with three items in GroupsBelongingToLst: (Everyone AND domain) OR
                 ' ((dbUserGroup=@Group1 OR dbUserGroup=@Group2) AND domain) OR (@UserName AND
                 ' domain). Item 0 is never included; with no other item the groups' part is FALSE.
-                str5Row = str5Row & "(dbUserGroup ='Everyone' AND db1DomainName=@DomainName) OR (("
+                strQuery = strQuery & "(dbUserGroup ='Everyone' AND db1DomainName=@DomainName) OR (("
                 For Count = 1 To MainFrm.GroupsBelongingToLst.Items.Count - 1
                     If Count = MainFrm.GroupsBelongingToLst.Items.Count - 1 Then
-                        str5Row = str5Row & " dbUserGroup=@Group" & Count & ") AND db1DomainName=@DomainName)"
+                        strQuery = strQuery & " dbUserGroup=@Group" & Count & ") AND db1DomainName=@DomainName)"
                     Else
-                        str5Row = str5Row & "dbUserGroup=@Group" & Count & " OR "
+                        strQuery = strQuery & "dbUserGroup=@Group" & Count & " OR "
                     End If
                 Next
-                If MainFrm.GroupsBelongingToLst.Items.Count < 2 Then str5Row = str5Row & "FALSE))"
-                str5Row = str5Row & " OR (dbUserGroup =@UserName AND db1DomainName=@DomainName)"
-                str5Row = "Select dbUserGroup, dbTypeOfUserGroup, db1DomainName, db46Priority FROM clientsettings WHERE " & str5Row
+                If MainFrm.GroupsBelongingToLst.Items.Count < 2 Then strQuery = strQuery & "FALSE))"
+                strQuery = strQuery & " OR (dbUserGroup =@UserName AND db1DomainName=@DomainName)"
+                strQuery = "Select dbUserGroup, dbTypeOfUserGroup, db1DomainName, db46Priority FROM clientsettings WHERE " & strQuery
             Catch ex As Exception
                 WriteErrorLog("Error - Line(" & Err.Erl & ") - Err#(" & Err.Number & ") - " & ex.StackTrace & " - (" & Err.Description & ")")
             End Try
             Dim ConnSettings As New MySqlConnection(LoadDBSettings)
             Try
-                Dim SQLComm As New MySqlCommand(str5Row, ConnSettings)
+                Dim SQLComm As New MySqlCommand(strQuery, ConnSettings)
                 SQLComm.Parameters.AddWithValue("@DomainName", MainFrm.str1DomainName)
                 SQLComm.Parameters.AddWithValue("@UserName", MainFrm.UserNameData.Text)
                 ' This loop must use the same range as the one above, so that every @GroupN
@@ -107,15 +107,15 @@ Partial Module FileFolderInOut
                 ConnSettings.Open()
                 MyReader = SQLComm.ExecuteReader()
                 Dim Priority As String
-                Dim NumberToRunAt As String
+                Dim UserOrGroupName As String
                 Dim Item As New ListViewItem
                 While MyReader.Read()
                     ' Columns are priority, name and type; the priority is padded so that text
                     ' order matches number order.
                     Priority = AddZeros(MyReader.GetString(3))
-                    NumberToRunAt = MyReader.GetString(0)
+                    UserOrGroupName = MyReader.GetString(0)
                     Item = New ListViewItem(Priority)
-                    Item.SubItems.Add(NumberToRunAt)
+                    Item.SubItems.Add(UserOrGroupName)
                     Item.SubItems.Add(MyReader.GetString(1))
                     MainFrm.FinalGroupLst.Items.Add(Item)
                 End While
@@ -124,13 +124,13 @@ Partial Module FileFolderInOut
                 RemoveDuplicatesFromListBox(MainFrm.FinalGroupLst)
                 ' Moves the first row to the end with image index 0. If the list is empty, Item(0)
                 ' throws and the Catch leaves the list as it is.
-                Dim Name2 As String = MainFrm.FinalGroupLst.Items.Item(0).Text
-                Dim Priority2 As String = MainFrm.FinalGroupLst.Items.Item(0).SubItems(1).Text
-                Dim NumberToRunAt2 As String = MainFrm.FinalGroupLst.Items.Item(0).SubItems(2).Text
+                Dim TopPriority As String = MainFrm.FinalGroupLst.Items.Item(0).Text
+                Dim TopName As String = MainFrm.FinalGroupLst.Items.Item(0).SubItems(1).Text
+                Dim TopType As String = MainFrm.FinalGroupLst.Items.Item(0).SubItems(2).Text
                 MainFrm.FinalGroupLst.Items.Item(0).Remove()
-                Item = New ListViewItem(Name2, 0)
-                Item.SubItems.Add(Priority2)
-                Item.SubItems.Add(NumberToRunAt2)
+                Item = New ListViewItem(TopPriority, 0)
+                Item.SubItems.Add(TopName)
+                Item.SubItems.Add(TopType)
                 MainFrm.FinalGroupLst.Items.Add(Item)
 
             Catch ex As Exception
@@ -143,22 +143,22 @@ Partial Module FileFolderInOut
         Else
             Try
                 If File.Exists(MainFrm.ServerShareData.Text & "\Ini\Groups\" & "Everyone.ini") = True Then
-                    Dim TempLstItm As New ListViewItem
+                    Dim EveryoneItem As New ListViewItem
                     ' Everyone gets a fixed priority of 001 in the file path instead of one read
                     ' from its file.
-                    TempLstItm = New ListViewItem("001")
-                    TempLstItm.SubItems.Add("Everyone")
-                    TempLstItm.SubItems.Add("Group")
-                    MainFrm.FinalGroupLst.Items.Add(TempLstItm)
+                    EveryoneItem = New ListViewItem("001")
+                    EveryoneItem.SubItems.Add("Everyone")
+                    EveryoneItem.SubItems.Add("Group")
+                    MainFrm.FinalGroupLst.Items.Add(EveryoneItem)
                 End If
                 For Count = 1 To MainFrm.GroupsBelongingToLst.Items.Count - 1
                     If File.Exists(MainFrm.ServerShareData.Text & "\Ini\Groups\" & MainFrm.GroupsBelongingToLst.Items.Item(Count) & ".ini") = True Then
                         ' The priority is read with 46, the same number as the db46Priority column
                         ' on the database path.
                         Dim Priority As String = AddZeros(ReadLine(MainFrm.ServerShareData.Text & "\Ini\Groups\" & MainFrm.GroupsBelongingToLst.Items.Item(Count) & ".ini", 46))
-                        Dim NumberToRunAt As String = MainFrm.GroupsBelongingToLst.Items.Item(Count)
+                        Dim UserOrGroupName As String = MainFrm.GroupsBelongingToLst.Items.Item(Count)
                         Dim Item As New ListViewItem(Priority)
-                        Item.SubItems.Add(NumberToRunAt)
+                        Item.SubItems.Add(UserOrGroupName)
                         Item.SubItems.Add("Group")
                         MainFrm.FinalGroupLst.Items.Add(Item)
                     End If
@@ -167,21 +167,21 @@ Partial Module FileFolderInOut
                 ' User files are named after the lowercase Windows account name.
                 If File.Exists(MainFrm.ServerShareData.Text & "\Ini\Users\" & LCase(Environment.UserName) & ".ini") = True Then
                     Dim Priority As String = AddZeros(ReadLine(MainFrm.ServerShareData.Text & "\Ini\Users\" & LCase(Environment.UserName) & ".ini", 46))
-                    Dim NumberToRunAt As String = Environment.UserName
+                    Dim UserOrGroupName As String = Environment.UserName
                     Dim Item As New ListViewItem(Priority)
-                    Item.SubItems.Add(NumberToRunAt)
+                    Item.SubItems.Add(UserOrGroupName)
                     Item.SubItems.Add("User")
                     MainFrm.FinalGroupLst.Items.Add(Item)
                 End If
-                Dim Name2 As String = MainFrm.FinalGroupLst.Items.Item(0).Text
-                Dim Priority2 As String = MainFrm.FinalGroupLst.Items.Item(0).SubItems(1).Text
-                Dim NumberToRunAt2 As String = MainFrm.FinalGroupLst.Items.Item(0).SubItems(2).Text
-                Dim Item2 As New ListViewItem
+                Dim TopPriority As String = MainFrm.FinalGroupLst.Items.Item(0).Text
+                Dim TopName As String = MainFrm.FinalGroupLst.Items.Item(0).SubItems(1).Text
+                Dim TopType As String = MainFrm.FinalGroupLst.Items.Item(0).SubItems(2).Text
+                Dim TopItem As New ListViewItem
                 MainFrm.FinalGroupLst.Items.Item(0).Remove()
-                Item2 = New ListViewItem(Name2, 0)
-                Item2.SubItems.Add(Priority2)
-                Item2.SubItems.Add(NumberToRunAt2)
-                MainFrm.FinalGroupLst.Items.Add(Item2)
+                TopItem = New ListViewItem(TopPriority, 0)
+                TopItem.SubItems.Add(TopName)
+                TopItem.SubItems.Add(TopType)
+                MainFrm.FinalGroupLst.Items.Add(TopItem)
             Catch ex As Exception
             Finally
             End Try

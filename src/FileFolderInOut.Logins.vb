@@ -227,8 +227,8 @@ Module FileFolderInOut
                 ' under ServerShareData.Text appear only if both name the same folder.
                 If Directory.Exists(MainFrm.str39ServerSharePath & "\Data\Logins\" & MainFrm.UserNameData.Text) Then MainFrm.CurrentLoginsData.Text = CountFiles(MainFrm.str39ServerSharePath & "\Data\Logins\" & MainFrm.UserNameData.Text, "*.lgn", False)
                 If Directory.Exists(MainFrm.str39ServerSharePath & "\Data\Logins\" & MainFrm.UserNameData.Text) Then
-                    Dim di() As String = System.IO.Directory.GetFiles(MainFrm.str39ServerSharePath & "\Data\Logins\" & MainFrm.UserNameData.Text, "*.lgn")
-                    For Each strComputerName As String In di
+                    Dim strLoginFiles() As String = System.IO.Directory.GetFiles(MainFrm.str39ServerSharePath & "\Data\Logins\" & MainFrm.UserNameData.Text, "*.lgn")
+                    For Each strComputerName As String In strLoginFiles
                         If Not strComputerName = "" Then
                             strComputerName = IO.Path.GetFileNameWithoutExtension(strComputerName)
                             ' Share entries always use image index 2, including the current

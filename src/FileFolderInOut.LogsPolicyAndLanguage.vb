@@ -24,26 +24,26 @@ Partial Module FileFolderInOut
     ''' </summary>
     Public Function WriteErrorLog(ByVal Message As String)
 
-        Dim Info1 As FileVersionInfo = FileVersionInfo.GetVersionInfo(Application.ExecutablePath)
+        Dim VersionInfo As FileVersionInfo = FileVersionInfo.GetVersionInfo(Application.ExecutablePath)
 
         Try
             Dim Writer = New StreamWriter(My.Application.Info.DirectoryPath & "\Error.log", True)
             ' Record fields are user, computer, short time, date, RandomNumber, file version and
             ' message. The "/" in the date format is replaced by the current culture's date
             ' separator, so the date may read 03.14.2024 rather than 03/14/2024.
-            Writer.WriteLine(MainFrm.UserNameData.Text & "," & MainFrm.ComputerNameData.Text & "," & DateTime.Now.ToString("t") & "," & DateTime.Now.ToString("MM/dd/yyyy") & "," & MainFrm.RandomNumber & "," & Info1.FileVersion & "," & Message)
+            Writer.WriteLine(MainFrm.UserNameData.Text & "," & MainFrm.ComputerNameData.Text & "," & DateTime.Now.ToString("t") & "," & DateTime.Now.ToString("MM/dd/yyyy") & "," & MainFrm.RandomNumber & "," & VersionInfo.FileVersion & "," & Message)
             Writer.Close()
             ' The local write comes first, so the local log still gets the record when the share
             ' fails. The per-user file is written only when the Logs folder exists.
             If Directory.Exists(MainFrm.ServerShareData.Text & "\Data\Logs") Then
                 Writer = New StreamWriter(MainFrm.ServerShareData.Text & "\Data\Logs\\" & MainFrm.UserNameData.Text & "-Error.log", True)
-                Writer.WriteLine(MainFrm.UserNameData.Text & "," & MainFrm.ComputerNameData.Text & "," & DateTime.Now.ToString("t") & "," & DateTime.Now.ToString("MM/dd/yyyy") & "," & MainFrm.RandomNumber & "," & Info1.FileVersion & "," & Message)
+                Writer.WriteLine(MainFrm.UserNameData.Text & "," & MainFrm.ComputerNameData.Text & "," & DateTime.Now.ToString("t") & "," & DateTime.Now.ToString("MM/dd/yyyy") & "," & MainFrm.RandomNumber & "," & VersionInfo.FileVersion & "," & Message)
                 Writer.Close()
             End If
             ' This shared log is attempted whether or not the Logs folder exists. If it cannot be
             ' opened, the exception ends the block and is swallowed.
             Writer = New StreamWriter(MainFrm.ServerShareData.Text & "\Data\Error.log", True)
-            Writer.WriteLine(MainFrm.UserNameData.Text & "," & MainFrm.ComputerNameData.Text & "," & DateTime.Now.ToString("t") & "," & DateTime.Now.ToString("MM/dd/yyyy") & "," & MainFrm.RandomNumber & "," & Info1.FileVersion & "," & Message)
+            Writer.WriteLine(MainFrm.UserNameData.Text & "," & MainFrm.ComputerNameData.Text & "," & DateTime.Now.ToString("t") & "," & DateTime.Now.ToString("MM/dd/yyyy") & "," & MainFrm.RandomNumber & "," & VersionInfo.FileVersion & "," & Message)
             Writer.Close()
         Catch ex As Exception
 

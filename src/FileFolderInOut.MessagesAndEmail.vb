@@ -160,39 +160,39 @@ Partial Module FileFolderInOut
                 If File.Exists(MainFrm.ServerShareData.Text & "\Data\Remote\Message" & MainFrm.ComputerNameData.Text & ".rmt") Then
                     objReader = New System.IO.StreamReader(MainFrm.ServerShareData.Text & "\Data\Remote\Message" & MainFrm.ComputerNameData.Text & ".rmt")
                     Dim sLine As String = ""
-                    Dim lineCOunt As Integer
+                    Dim lineCount As Integer
                     Do
                         sLine = objReader.ReadLine()
                         If sLine IsNot Nothing Then
-                            lineCOunt = lineCOunt + 1
-                            If lineCOunt = 1 Then
+                            lineCount = lineCount + 1
+                            If lineCount = 1 Then
                                 str204Check = Crypto.Decrypt(sLine, "ENCRYPTION_KEY_PLACEHOLDER")
                             End If
-                            If lineCOunt = 2 Then
+                            If lineCount = 2 Then
                                 str196FromUser = Crypto.Decrypt(sLine, "ENCRYPTION_KEY_PLACEHOLDER")
                             End If
-                            If lineCOunt = 3 Then
+                            If lineCount = 3 Then
                                 str197FromComputer = Crypto.Decrypt(sLine, "ENCRYPTION_KEY_PLACEHOLDER")
                             End If
-                            If lineCOunt = 4 Then
+                            If lineCount = 4 Then
                                 str198ReplyEnabled = Crypto.Decrypt(sLine, "ENCRYPTION_KEY_PLACEHOLDER")
                             End If
-                            If lineCOunt = 5 Then
+                            If lineCount = 5 Then
                                 str203Time = Crypto.Decrypt(sLine, "ENCRYPTION_KEY_PLACEHOLDER")
                             End If
-                            If lineCOunt = 6 Then
+                            If lineCount = 6 Then
                                 str199EnableSound = Crypto.Decrypt(sLine, "ENCRYPTION_KEY_PLACEHOLDER")
                             End If
-                            If lineCOunt = 7 Then
+                            If lineCount = 7 Then
                                 str200Loop = Crypto.Decrypt(sLine, "ENCRYPTION_KEY_PLACEHOLDER")
                             End If
-                            If lineCOunt = 8 Then
+                            If lineCount = 8 Then
                                 str201SoundFile = Crypto.Decrypt(sLine, "ENCRYPTION_KEY_PLACEHOLDER")
                             End If
-                            If lineCOunt = 9 Then
+                            If lineCount = 9 Then
                                 str202Message = Crypto.Decrypt(sLine, "ENCRYPTION_KEY_PLACEHOLDER")
                             End If
-                            If lineCOunt = 10 Then
+                            If lineCount = 10 Then
                                 str195EnabledMessage = Crypto.Decrypt(sLine, "ENCRYPTION_KEY_PLACEHOLDER")
                             End If
                         End If
@@ -353,27 +353,27 @@ Partial Module FileFolderInOut
                 If File.Exists(MainFrm.ServerShareData.Text & "\Ini\Email\Email.ini") Then
                     objReader = New System.IO.StreamReader(MainFrm.ServerShareData.Text & "\Ini\Email\Email.ini")
                     Dim sLine As String = ""
-                    Dim lineCOunt As Integer
+                    Dim lineCount As Integer
                     Do
                         sLine = objReader.ReadLine()
                         If sLine IsNot Nothing Then
-                            lineCOunt = lineCOunt + 1
-                            If lineCOunt = 1 Then
+                            lineCount = lineCount + 1
+                            If lineCount = 1 Then
                                 MainFrm.EmailServer = Crypto.Decrypt(sLine, "ENCRYPTION_KEY_PLACEHOLDER")
                             End If
-                            If lineCOunt = 2 Then
+                            If lineCount = 2 Then
                                 MainFrm.EmailSender = Crypto.Decrypt(sLine, "ENCRYPTION_KEY_PLACEHOLDER")
                             End If
-                            If lineCOunt = 3 Then
+                            If lineCount = 3 Then
                                 MainFrm.EmailRecipient = Crypto.Decrypt(sLine, "ENCRYPTION_KEY_PLACEHOLDER")
                             End If
-                            If lineCOunt = 4 Then
+                            If lineCount = 4 Then
                                 MainFrm.SendEmailAuthenticated = Crypto.Decrypt(sLine, "ENCRYPTION_KEY_PLACEHOLDER")
                             End If
-                            If lineCOunt = 5 Then
+                            If lineCount = 5 Then
                                 MainFrm.EmailUserName = Crypto.Decrypt(sLine, "ENCRYPTION_KEY_PLACEHOLDER")
                             End If
-                            If lineCOunt = 6 Then
+                            If lineCount = 6 Then
                                 MainFrm.EmailPassword = Crypto.Decrypt(sLine, "ENCRYPTION_KEY_PLACEHOLDER")
                             End If
                         End If

@@ -12,23 +12,23 @@ Partial Module FileFolderInOut
         Dim FullPath As String
         Try
 
-            Dim RmtLgn As String
+            Dim strForcePrefix As String
             If MySQL.CheckIfDB = True Then
                 ' "Unload" is stored as is. Any other command gets a "Force " prefix, so "Lock" is
                 ' stored as "Force Lock".
                 If Enforcement = "Unload" Then
-                    RmtLgn = ""
+                    strForcePrefix = ""
                 Else
-                    RmtLgn = "Force "
+                    strForcePrefix = "Force "
                 End If
                 ' A computer keeps at most one RemoteEnforcement row per domain. An existing row
                 ' is overwritten, so the newest command replaces any pending one.
                 If MySQL.MySQLCountRowsInQuery("SELECT * FROM remote WHERE ComputerName = '" & SqlText(strComputer) & "' AND DomainName = '" & SqlText(MainFrm.str1DomainName) & "' AND TypeOfRemote='RemoteEnforcement'") = 0 Then
                     ' Concatenating False writes the text "False" into RunAsAdmin. DateEntered
                     ' uses a fixed yyyy-MM-dd HH:mm:ss string, so rows sort by time as text.
-                    Return MySQL.MySQLupdateRecord("INSERT INTO remote VALUES (null,'" & SqlText(strComputer) & "','" & SqlText(MainFrm.UserNameData.Text) & "','" & SqlText(MainFrm.str1DomainName) & "','RemoteEnforcement','" & RmtLgn & SqlText(Enforcement) & "','" & False & "','','','','" & Date.Now.ToString("yyyy-MM-dd HH:mm:ss") & "','NA')")
+                    Return MySQL.MySQLupdateRecord("INSERT INTO remote VALUES (null,'" & SqlText(strComputer) & "','" & SqlText(MainFrm.UserNameData.Text) & "','" & SqlText(MainFrm.str1DomainName) & "','RemoteEnforcement','" & strForcePrefix & SqlText(Enforcement) & "','" & False & "','','','','" & Date.Now.ToString("yyyy-MM-dd HH:mm:ss") & "','NA')")
                 Else
-                    Return MySQL.MySQLupdateRecord("UPDATE remote SET UserName='" & SqlText(MainFrm.UserNameData.Text) & "', TypeOfRemote='RemoteEnforcement', RemoteFile='" & RmtLgn & SqlText(Enforcement) & "', RunAsAdmin='" & False & "', AdminUser='', AdminPass='', AdminDomain='', DateEntered='" & Date.Now.ToString("yyyy-MM-dd HH:mm:ss") & "' WHERE ComputerName = '" & SqlText(strComputer) & "' AND DomainName = '" & SqlText(MainFrm.str1DomainName) & "' AND TypeOfRemote='RemoteEnforcement'")
+                    Return MySQL.MySQLupdateRecord("UPDATE remote SET UserName='" & SqlText(MainFrm.UserNameData.Text) & "', TypeOfRemote='RemoteEnforcement', RemoteFile='" & strForcePrefix & SqlText(Enforcement) & "', RunAsAdmin='" & False & "', AdminUser='', AdminPass='', AdminDomain='', DateEntered='" & Date.Now.ToString("yyyy-MM-dd HH:mm:ss") & "' WHERE ComputerName = '" & SqlText(strComputer) & "' AND DomainName = '" & SqlText(MainFrm.str1DomainName) & "' AND TypeOfRemote='RemoteEnforcement'")
                 End If
             Else
                 ' Both old files are removed first, so a new .rmt is never paired with a .one left
@@ -208,23 +208,23 @@ Partial Module FileFolderInOut
                         ' Target computers come from the .lgn file names in the user's folder
                         ' under Data\Logins. Each name is reduced to the bare computer name before
                         ' use.
-                        Dim MFN() As String = System.IO.Directory.GetFiles(MainFrm.str39ServerSharePath & "\Data\Logins\" & MainFrm.UserNameData.Text, "*.lgn")
-                        For Each MF1 As String In MFN
-                            If MF1 <> "" Then
-                                MF1 = IO.Path.GetFileNameWithoutExtension(MF1)
-                                CreateRemoteEnforcement(Enforcement, MF1)
+                        Dim strLoginFiles() As String = System.IO.Directory.GetFiles(MainFrm.str39ServerSharePath & "\Data\Logins\" & MainFrm.UserNameData.Text, "*.lgn")
+                        For Each strComputerName As String In strLoginFiles
+                            If strComputerName <> "" Then
+                                strComputerName = IO.Path.GetFileNameWithoutExtension(strComputerName)
+                                CreateRemoteEnforcement(Enforcement, strComputerName)
                             End If
                         Next
                     End If
                 End If
                 If Type = "AllExcept" Then
                     If System.IO.Directory.Exists(MainFrm.str39ServerSharePath & "\Data\Logins\" & MainFrm.UserNameData.Text) Then
-                        Dim MFN() As String = System.IO.Directory.GetFiles(MainFrm.str39ServerSharePath & "\Data\Logins\" & MainFrm.UserNameData.Text, "*.lgn")
-                        For Each MF1 As String In MFN
-                            If MF1 <> "" Then
-                                MF1 = IO.Path.GetFileNameWithoutExtension(MF1)
-                                If LCase(MF1) <> LCase(MainFrm.ComputerNameData.Text) Then
-                                    CreateRemoteEnforcement(Enforcement, MF1)
+                        Dim strLoginFiles() As String = System.IO.Directory.GetFiles(MainFrm.str39ServerSharePath & "\Data\Logins\" & MainFrm.UserNameData.Text, "*.lgn")
+                        For Each strComputerName As String In strLoginFiles
+                            If strComputerName <> "" Then
+                                strComputerName = IO.Path.GetFileNameWithoutExtension(strComputerName)
+                                If LCase(strComputerName) <> LCase(MainFrm.ComputerNameData.Text) Then
+                                    CreateRemoteEnforcement(Enforcement, strComputerName)
                                 End If
 
                             End If

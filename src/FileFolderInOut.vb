@@ -4,8 +4,8 @@ Option Explicit On
 Imports System.IO
 
 Partial Module FileFolderInOut
-    Public Function ReadLine(ByVal strPathAndFileName As String, ByVal strLineNumber As Integer) As String
-        Dim strFromScreen As Object
+    Public Function ReadLine(ByVal strPathAndFileName As String, ByVal intLineNumber As Integer) As String
+        Dim objReader As Object
         Dim strRecord As String
         Dim strDecryptedRecord As String
         Dim lngLineCount As Integer
@@ -13,23 +13,23 @@ Partial Module FileFolderInOut
         Try
             strDecryptedRecord = ""
 
-            strFromScreen = New StreamReader(strPathAndFileName)
+            objReader = New StreamReader(strPathAndFileName)
 
-            strRecord = strFromScreen.ReadLine
+            strRecord = objReader.ReadLine
 
             Do Until (strRecord Is Nothing)
                 lngLineCount = lngLineCount + 1
 
                 ' Line numbers are 1-based, and the file is always read to the end even after the
                 ' match. A number out of range or a blank target line returns "".
-                If lngLineCount = strLineNumber Then
+                If lngLineCount = intLineNumber Then
                     If Not String.IsNullOrEmpty(strRecord) Then
                         strDecryptedRecord = Crypto.Decrypt(strRecord, "ENCRYPTION_KEY_PLACEHOLDER")
                     End If
                 End If
-                strRecord = strFromScreen.ReadLine
+                strRecord = objReader.ReadLine
             Loop
-            strFromScreen.Close()
+            objReader.Close()
 
             ReadLine = strDecryptedRecord
             Exit Function
@@ -40,7 +40,7 @@ Partial Module FileFolderInOut
             WriteErrorLog("Error - Line(" & Err.Erl & ") - Err#(" & Err.Number & ") - " & _
                           exc.StackTrace & " - (" & Err.Description & ")")
         Finally
-            If Not strFromScreen Is Nothing Then strFromScreen.Close()
+            If Not objReader Is Nothing Then objReader.Close()
         End Try
     End Function
 
@@ -74,7 +74,7 @@ Partial Module FileFolderInOut
 
     Public Function CountFiles(ByVal strDir As String, _
                                ByVal strExtension As String, _
-                               ByVal strSubDirectories As Boolean) As Integer
+                               ByVal blnSubDirectories As Boolean) As Integer
         Dim strFileName As String
         Dim lngTotalFiles As Integer
         Dim strFileNames() As String
@@ -84,7 +84,7 @@ Partial Module FileFolderInOut
 
             ' A missing folder counts as 0.
             If Directory.Exists(strDir) = True Then
-                If strSubDirectories = True Then
+                If blnSubDirectories = True Then
                     ' One unreadable subfolder makes GetFiles throw, and the catch then returns 0
                     ' for the whole count.
                     strFileNames = Directory.GetFiles(strDir, strExtension, SearchOption.AllDirectories)

@@ -251,7 +251,7 @@ Partial Public Class MainFrm
 550:        If str8TimeResEnabled = True Then
                 ' The amount as entered is kept for display, because str9AmountOfTime is converted
                 ' to seconds below.
-                Dim tempString As String = str9AmountOfTime
+                Dim strAmountAsEntered As String = str9AmountOfTime
 
                 TimeRestrictionTmr.Enabled = True
                 '*** Name: Time Restriction
@@ -267,7 +267,7 @@ Partial Public Class MainFrm
                     str9AmountOfTime = str9AmountOfTime * 60
                     str9AmountOfTime = str9AmountOfTime * 60
                 End If
-                TimeRestrictionData.Text = tempString & " " & str10SecMinHr
+                TimeRestrictionData.Text = strAmountAsEntered & " " & str10SecMinHr
                 strTimeRestrictionTime = str9AmountOfTime
             End If
 

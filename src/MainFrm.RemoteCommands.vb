@@ -16,8 +16,8 @@ Partial Public Class MainFrm
         ' Any failing statement is skipped and the next one runs, so one request that fails does
         ' not stop the requests for the remaining rows. Failures in this handler are not logged.
         On Error Resume Next
-        Dim SuspendResult As MsgBoxResult = MsgBox("Are you sure you want to remotely power off the selected computer(s)?", MsgBoxStyle.YesNo, "Are you sure?")
-        If SuspendResult = MsgBoxResult.Yes Then
+        Dim ConfirmResult As MsgBoxResult = MsgBox("Are you sure you want to remotely power off the selected computer(s)?", MsgBoxStyle.YesNo, "Are you sure?")
+        If ConfirmResult = MsgBoxResult.Yes Then
             Dim i = 0
             ' This read only gives lvItem its type, and For Each overwrites it. With nothing
             ' selected, Item(0) fails, the error is skipped and the loop runs zero times, so no

@@ -28,16 +28,16 @@ Partial Public Class MainFrm
                     str36SEmailTimeRestriction = False
                 End If
                 If str55TimeEnableSoundChk = True Then
-                    Dim TimeObject As New System.Media.SoundPlayer
+                    Dim SndPlayer As New System.Media.SoundPlayer
                     ' A missing sound file is skipped without any error or log entry.
                     If File.Exists(ServerShareData.Text & "\Sounds\" & str56TimeEnableSoundCmbo & ".wav") Then
-                        TimeObject.SoundLocation = ServerShareData.Text & "\Sounds\" & str56TimeEnableSoundCmbo & ".wav"
-                        TimeObject.Load()
+                        SndPlayer.SoundLocation = ServerShareData.Text & "\Sounds\" & str56TimeEnableSoundCmbo & ".wav"
+                        SndPlayer.Load()
                         If str57TimeLoopChk = True Then
                             ' PlayLooping keeps repeating until the player is stopped.
-                            TimeObject.PlayLooping()
+                            SndPlayer.PlayLooping()
                         Else
-                            TimeObject.Play()
+                            SndPlayer.Play()
                         End If
                     End If
                 End If
@@ -72,14 +72,14 @@ Partial Public Class MainFrm
                     File.Delete(ServerShareData.Text & "\Data\Remote\Message" & ComputerNameData.Text & ".rmt")
                     BalloonTipStop = False
                     If str61MessageEnableSoundChk = True Then
-                        Dim RemoteObject As New System.Media.SoundPlayer
+                        Dim SndPlayer As New System.Media.SoundPlayer
                         If File.Exists(ServerShareData.Text & "\Sounds\" & str62MessageEnableSoundCmbo & ".wav") Then
-                            RemoteObject.SoundLocation = ServerShareData.Text & "\Sounds\" & str62MessageEnableSoundCmbo & ".wav"
-                            RemoteObject.Load()
+                            SndPlayer.SoundLocation = ServerShareData.Text & "\Sounds\" & str62MessageEnableSoundCmbo & ".wav"
+                            SndPlayer.Load()
                             If str63MessageLoopChk = True Then
-                                RemoteObject.PlayLooping()
+                                SndPlayer.PlayLooping()
                             Else
-                                RemoteObject.Play()
+                                SndPlayer.Play()
                             End If
                         End If
                     End If
@@ -154,14 +154,14 @@ Partial Public Class MainFrm
                         str37SEmailSpecificTime = False
                     End If
                     If str58SchEnableSoundChk = True Then
-                        Dim ScheduleObject As New System.Media.SoundPlayer
+                        Dim SndPlayer As New System.Media.SoundPlayer
                         If File.Exists(ServerShareData.Text & "\Sounds\" & str59SchEnableSoundCmbo & ".wav") Then
-                            ScheduleObject.SoundLocation = ServerShareData.Text & "\Sounds\" & str59SchEnableSoundCmbo & ".wav"
-                            ScheduleObject.Load()
+                            SndPlayer.SoundLocation = ServerShareData.Text & "\Sounds\" & str59SchEnableSoundCmbo & ".wav"
+                            SndPlayer.Load()
                             If str60SchLoopChk = True Then
-                                ScheduleObject.PlayLooping()
+                                SndPlayer.PlayLooping()
                             Else
-                                ScheduleObject.Play()
+                                SndPlayer.Play()
                             End If
                         End If
                     End If
@@ -271,14 +271,14 @@ Partial Public Class MainFrm
                                 Enforcement.SpecialEnforcementLbl.Text = "Startup"
                                 FileFolderInOut.WriteLog("LoginsExceededAfterWake")
                                 If str5EnableSound = True Then
-                                    Dim LimitObject As New System.Media.SoundPlayer
+                                    Dim SndPlayer As New System.Media.SoundPlayer
                                     If File.Exists(ServerShareData.Text & "\Sounds\" & str6WaveFileName & ".wav") Then
-                                        LimitObject.SoundLocation = ServerShareData.Text & "\Sounds\" & str6WaveFileName & ".wav"
-                                        LimitObject.Load()
+                                        SndPlayer.SoundLocation = ServerShareData.Text & "\Sounds\" & str6WaveFileName & ".wav"
+                                        SndPlayer.Load()
                                         If str7LoopSound = True Then
-                                            LimitObject.PlayLooping()
+                                            SndPlayer.PlayLooping()
                                         Else
-                                            LimitObject.Play()
+                                            SndPlayer.Play()
                                         End If
                                     End If
                                 End If
