@@ -1,6 +1,5 @@
 Imports System.IO
 Imports MySql.Data.MySqlClient
-Imports System.DirectoryServices
 Partial Module FileFolderInOut
 
 #Region "Find Computer"

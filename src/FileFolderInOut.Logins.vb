@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Security.AccessControl
 Imports System.Diagnostics
 Imports MySql.Data.MySqlClient
 

@@ -1,20 +1,8 @@
 Imports System
-Imports System.Management
-Imports System.Net.NetworkInformation
-Imports System.ServiceProcess
-Imports System.Security.Cryptography
 Imports System.IO
-Imports Microsoft.Win32
-Imports System.Runtime.CompilerServices
-Imports MySql
-Imports MySql.Data
 Imports MySql.Data.MySqlClient
 Imports System.Windows.Forms
-Imports System.Reflection
-Imports System.Resources
 Imports System.Diagnostics
-Imports System.ComponentModel
-Imports System.ComponentModel.DescriptionAttribute
 
 Partial Module FileFolderInOut
     ''' <summary>

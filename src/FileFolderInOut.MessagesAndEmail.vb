@@ -1,13 +1,5 @@
 Imports System.IO
-Imports Microsoft.Win32
-Imports System.Environment
 Imports MySql.Data.MySqlClient
-Imports System.Net.Mail
-Imports System.Security.AccessControl
-Imports System.Security.Cryptography.X509Certificates
-Imports System.Net.Security
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement
-Imports System.Security.Cryptography
 
 Partial Module FileFolderInOut
 

@@ -1,8 +1,4 @@
 Imports System.IO
-Imports System.Security.AccessControl
-Imports System.IO.Compression
-Imports System.Runtime.InteropServices
-Imports System.Net.Sockets
 Imports MySql.Data.MySqlClient
 
 Partial Module FileFolderInOut

@@ -1,9 +1,7 @@
 Imports Microsoft.Win32
-Imports System.ComponentModel
 Imports System.Drawing
 Imports System.Diagnostics
 Imports System.Windows.Forms
-Imports MySql.Data
 Imports MySql.Data.MySqlClient
 Imports System.IO
 Imports System.Media

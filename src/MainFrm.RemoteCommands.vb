@@ -1,7 +1,5 @@
 Imports MySql.Data.MySqlClient
-Imports System.Threading
 Imports System.IO
-Imports System.DirectoryServices
 
 Partial Public Class MainFrm
     Inherits System.Windows.Forms.Form

@@ -1,10 +1,5 @@
 Imports System
-Imports System.ComponentModel
-Imports System.DirectoryServices
-Imports System.Security.Cryptography
 Imports System.IO
-Imports Microsoft.Win32
-Imports MySql.Data.MySqlClient
 
 Partial Public Class MainFrm
     Inherits System.Windows.Forms.Form

@@ -1,12 +1,5 @@
-Imports System.Data.SqlClient
 Imports System.IO
-Imports System.Runtime.InteropServices
-Imports System.DirectoryServices
-Imports System.Threading
-Imports System.Net.NetworkInformation
-Imports System.Net.Sockets
 Imports MySql.Data.MySqlClient
-Imports LimitLogins3Client.MySQL
 
 Partial Public Class MainFrm
     Inherits System.Windows.Forms.Form
