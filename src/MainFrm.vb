@@ -1,9 +1,3 @@
-Imports MySql.Data.MySqlClient
-Imports Microsoft.Win32
-Imports System.DirectoryServices
-Imports System.Security.AccessControl
-
-
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class MainFrm
     Inherits System.Windows.Forms.Form
@@ -40,11 +34,6 @@ Partial Public Class MainFrm
     Public str18Thursday As Boolean
     Public str19Friday As Boolean
     Public str20Saturday As Boolean
-    ''' <summary>
-    ''' Unlike its neighbours str40 and str42, which are Object, this one is a Date. It holds
-    ''' Date.MinValue until assigned, so a never-set expiry compares as earlier than every real
-    ''' date.
-    ''' </summary>
     Public str21SchEnfEnforcement As String
     Public str22DisableClientIcon As Boolean
     Public str23ClearConnections As Boolean
@@ -65,6 +54,11 @@ Partial Public Class MainFrm
     Public str38CancelPassword As Object
     Public str39ServerSharePath As String
     Public str40DateOfExpire1 As Object
+    ''' <summary>
+    ''' Unlike its neighbours str40 and str42, which are Object, this one is a Date. It holds
+    ''' Date.MinValue until assigned, so a never-set expiry compares as earlier than every real
+    ''' date.
+    ''' </summary>
     Public str41DateOfExpire As Date
     Public str42DateOfExpire3 As Object
     Public str43EnableRemoteCmds As Boolean
