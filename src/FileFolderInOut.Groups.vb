@@ -13,14 +13,14 @@ Partial Module FileFolderInOut
         ' Database.ini in the program folder selects the database source; without it the logins
         ' are read from .lgn files on the server share.
         If File.Exists(My.Application.Info.DirectoryPath & "\Database.ini") = True Then
-            Dim ConnSettings As New MySqlConnection(LoadDBSettings)
+            Dim MyConnection As New MySqlConnection(LoadDBSettings)
             Dim MyReader As MySqlDataReader
             Try
                 Dim SQLSelect As String = "SELECT ComputerName FROM computerinfo WHERE UserName=@UserName AND DomainName=@DomainName"
-                Dim SQLComm As New MySqlCommand(SQLSelect, ConnSettings)
+                Dim SQLComm As New MySqlCommand(SQLSelect, MyConnection)
                 SQLComm.Parameters.AddWithValue("@UserName", MainFrm.UserNameData.Text)
                 SQLComm.Parameters.AddWithValue("@DomainName", MainFrm.str1DomainName)
-                ConnSettings.Open()
+                MyConnection.Open()
                 MyReader = SQLComm.ExecuteReader()
                 While MyReader.Read()
                     ' The case-insensitive comparison leaves this computer out of the list,
@@ -30,15 +30,15 @@ Partial Module FileFolderInOut
                     End If
                 End While
                 MyReader.Close()
-                ConnSettings.Close()
+                MyConnection.Close()
             Catch ex As Exception
                 ' A database error keeps whatever rows were already added and writes nothing to
                 ' the error log.
                 Exit Try
             Finally
                 ' This closes the connection only when an exception left it open.
-                If ConnSettings.State <> ConnectionState.Closed Then
-                    ConnSettings.Close()
+                If MyConnection.State <> ConnectionState.Closed Then
+                    MyConnection.Close()
                 End If
             End Try
         Else
@@ -92,9 +92,9 @@ Partial Module FileFolderInOut
             Catch ex As Exception
                 WriteErrorLog("Error - Line(" & Err.Erl & ") - Err#(" & Err.Number & ") - " & ex.StackTrace & " - (" & Err.Description & ")")
             End Try
-            Dim ConnSettings As New MySqlConnection(LoadDBSettings)
+            Dim MyConnection As New MySqlConnection(LoadDBSettings)
             Try
-                Dim SQLComm As New MySqlCommand(strQuery, ConnSettings)
+                Dim SQLComm As New MySqlCommand(strQuery, MyConnection)
                 SQLComm.Parameters.AddWithValue("@DomainName", MainFrm.str1DomainName)
                 SQLComm.Parameters.AddWithValue("@UserName", MainFrm.UserNameData.Text)
                 ' This loop must use the same range as the one above, so that every @GroupN
@@ -103,7 +103,7 @@ Partial Module FileFolderInOut
                     SQLComm.Parameters.AddWithValue("@Group" & Count, CStr(MainFrm.GroupsBelongingToLst.Items.Item(Count)))
                 Next
                 Dim MyReader As MySqlDataReader
-                ConnSettings.Open()
+                MyConnection.Open()
                 MyReader = SQLComm.ExecuteReader()
                 Dim Priority As String
                 Dim UserOrGroupName As String
@@ -119,7 +119,7 @@ Partial Module FileFolderInOut
                     MainFrm.FinalGroupLst.Items.Add(Item)
                 End While
                 MyReader.Close()
-                ConnSettings.Close()
+                MyConnection.Close()
                 RemoveDuplicatesFromListBox(MainFrm.FinalGroupLst)
                 ' Moves the first row to the end with image index 0. If the list is empty, Item(0)
                 ' throws and the Catch leaves the list as it is.
@@ -135,8 +135,8 @@ Partial Module FileFolderInOut
             Catch ex As Exception
                 WriteErrorLog("Error - Line(" & Err.Erl & ") - Err#(" & Err.Number & ") - " & ex.StackTrace & " - (" & Err.Description & ")")
             Finally
-                If ConnSettings.State <> ConnectionState.Closed Then
-                    ConnSettings.Close()
+                If MyConnection.State <> ConnectionState.Closed Then
+                    MyConnection.Close()
                 End If
             End Try
         Else

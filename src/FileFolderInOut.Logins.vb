@@ -189,8 +189,8 @@ Module FileFolderInOut
             ' SQL Setup
             Dim mainconn As MySqlConnection = New MySqlConnection(LoadDBSettings())
             Try
-                Dim counterQuery As String = "SELECT ComputerName FROM computerinfo WHERE UserName=@UserName AND DomainName=@DomainName"
-                Dim mainComm As MySqlCommand = New MySqlCommand(counterQuery, mainconn)
+                Dim strQuery As String = "SELECT ComputerName FROM computerinfo WHERE UserName=@UserName AND DomainName=@DomainName"
+                Dim mainComm As MySqlCommand = New MySqlCommand(strQuery, mainconn)
                 mainComm.Parameters.AddWithValue("@UserName", MainFrm.UserNameData.Text)
                 mainComm.Parameters.AddWithValue("@DomainName", MainFrm.str1DomainName & "")
 

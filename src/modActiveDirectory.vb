@@ -91,7 +91,6 @@ Module modActiveDirectory
         Dim objSearch As New DirectorySearcher(New DirectoryEntry("LDAP://" & strDomain))
         Dim intFrom, intTo, intIndex As Integer
         Dim strBelongsTo As String
-        Dim stbIds As New System.Text.StringBuilder
         Dim objResults As SearchResult
         ' Search LDAP for group membership
         objSearch.Filter = "saMAccountName=" & strLoginName
@@ -119,7 +118,7 @@ Module modActiveDirectory
             objSearch.SearchRoot.Dispose()
             objSearch.Dispose()
         End Try
-        Return stbIds.ToString.Trim
+        Return ""
     End Function
     'GetGroups...
     Public Function GetAllGroups(ByVal strDomain As String) As String()
